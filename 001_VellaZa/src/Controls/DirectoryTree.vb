@@ -32,6 +32,11 @@ Partial Public Class DirectoryTree
     Public Event AfterDirectoryListed(ByVal sender As Object, ByVal Directory As String)
 
     Public Event DirectoryListError(ByVal sender As Object, ByVal Directory As String)
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     Private Sub DirectoryTree_AfterExpand(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles Me.AfterExpand
         ' A node's Tag holds the folder it was listed from, not its own path, so its full path is
         ' Tag combined with Text.

@@ -50,7 +50,11 @@ Public Class SimpleLabelList
 
     Public Sub DrawItems()
 
-        For i As Integer = 0 To _items.Count
+        Me.Controls.Clear()
+        Dim keys As New ArrayList(_items.Keys)
+        For i As Integer = 0 To _items.Count - 1
+            Me.Controls.Add(New Label With {.Text = CStr(keys(i)), .AutoSize = True, .Location = New Point(0, i * 18)})
+            Me.Controls.Add(New Label With {.Text = CStr(_items(keys(i))), .AutoSize = True, .Location = New Point(Me.Width \ 2, i * 18)})
         Next
 
     End Sub

@@ -1,6 +1,6 @@
 Imports System.ComponentModel
 Imports VellaZa.Suite.Core.Registry
-Imports VellaZa.Suite.FileSystem.IO
+Imports VellaZa.Suite.FileSystem
 Imports VellaZa.Update
 Imports FileOps.Common
 Imports FileOps.[Interface]
