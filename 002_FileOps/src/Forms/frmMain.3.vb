@@ -212,7 +212,9 @@ Namespace Forms
         End Sub
 
         Private Sub cmdJoinMixed_SourceFiles_Remove_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles cmdJoinMixed_SourceFiles_Remove.Click
-
+            For i = lvwJoinedMixed_SourceFiles.SelectedItems.Count - 1 To 0 Step -1
+                lvwJoinedMixed_SourceFiles.SelectedItems.Item(i).Remove()
+            Next
         End Sub
 
         Private Sub cmdJoinMixed_SourceFiles_Clear_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles cmdJoinMixed_SourceFiles_Clear.Click

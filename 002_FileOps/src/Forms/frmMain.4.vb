@@ -304,6 +304,8 @@ Partial Public Class frmMain
         If txtChecksum_OutputFile.Text.Length = 0 Then Return
         If radChecksum_ModeVerify.Checked Then
             Select Case System.IO.Path.GetExtension(txtChecksum_OutputFile.Text).ToLower
+                Case ".foc"
+                    Checksum.ReadHashes()
                 Case ".sfv"
                     Checksum.ReadHashesSFV()
                 Case ".lst", ".md5"

@@ -19,7 +19,7 @@ Namespace Operations
   ''' </summary>
   Friend Class Checksum
 
-    Friend Shared CurrentDirectory As String
+    Friend Shared CurrentDirectory As String = ""
 
     ''' <summary>
     ''' The second column holds the status, which Create later overwrites.
