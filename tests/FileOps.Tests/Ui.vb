@@ -74,6 +74,13 @@ Public Module Ui
     End Sub
 
     ''' <summary>
+    ''' Clicks a control with the left mouse button.
+    ''' </summary>
+    Public Sub ClickOn(ByVal Target As Control)
+        GetType(Control).GetMethod("OnClick", Hidden).Invoke(Target, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+    End Sub
+
+    ''' <summary>
     ''' The event column of a log list, one line an entry.
     ''' </summary>
     Public Function LogOf(ByVal Log As ListView) As String

@@ -329,10 +329,10 @@ Namespace Forms
             dlgOpen.Filter = "All Files (*.*)|*.*"
             If dlgOpen.ShowDialog() = DialogResult.OK Then
                 txtSplit_File.Text = dlgOpen.FileName
-                ' SplitSize must be set before TotalSplitParts is read. The size text must hold a
-                ' whole number, or Convert.ToInt64 throws.
-                Me.Split.SplitSize = System.Convert.ToInt64(txtSplit_SplitSize.Text)
+                ' InputFilename must be set before SplitSize, whose setter counts the parts. The
+                ' size text must hold a whole number, or Convert.ToInt64 throws.
                 Me.Split.InputFilename = txtSplit_File.Text
+                Me.Split.SplitSize = System.Convert.ToInt64(txtSplit_SplitSize.Text)
 
                 ' The file's own folder is used only when no output path has been chosen yet, so
                 ' an earlier choice is kept.

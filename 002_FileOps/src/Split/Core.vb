@@ -122,13 +122,13 @@ Public Class Core
     End If
 
     Dim infFile As New System.IO.FileInfo(InputFilename)
-    ' Both divisions round to the nearest whole number, not up. A 2500 KB file in 1024 KB parts
-    ' gives 2.
-    Dim inpFileLength As Long = infFile.Length / (1024)
+    ' Rounded up, as Perform writes the remainder as a last part. A 2500 KB file in 1024 KB
+    ' parts gives 3.
+    Dim inpFileLength As Long = infFile.Length
     Dim res As Integer = 0
     infFile = Nothing
 
-    TotalSplitParts = inpFileLength / Me.SplitSize
+    TotalSplitParts = Math.Ceiling(inpFileLength / (Me.SplitSize * 1024))
   End Sub
 #End Region
 
