@@ -74,6 +74,18 @@ Public Module Ui
     End Sub
 
     ''' <summary>
+    ''' Lets the window run, as its message loop would, until Condition holds (at most 10 s).
+    ''' </summary>
+    Public Sub WaitFor(ByVal Condition As Func(Of Boolean))
+        Dim Until As Date = Date.Now.AddSeconds(10)
+        While Not Condition() AndAlso Date.Now < Until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Assert.True(Condition())
+    End Sub
+
+    ''' <summary>
     ''' Clicks a control with the left mouse button.
     ''' </summary>
     Public Sub ClickOn(ByVal Target As Control)
