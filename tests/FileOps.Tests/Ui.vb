@@ -74,6 +74,26 @@ Public Module Ui
     End Sub
 
     ''' <summary>
+    ''' Clicks the link of a LinkLabel.
+    ''' </summary>
+    Public Sub ClickLink(ByVal Target As LinkLabel)
+        GetType(LinkLabel).GetMethod("OnLinkClicked", Hidden).Invoke(Target, New Object() {New LinkLabelLinkClickedEventArgs(Target.Links(0))})
+    End Sub
+
+    ''' <summary>
+    ''' The checkout's top folder, which holds stubs/.
+    ''' </summary>
+    Public ReadOnly Property Root As String
+        Get
+            Dim Folder As String = Path.GetDirectoryName(GetType(Ui).Assembly.Location)
+            While Not Directory.Exists(Path.Combine(Folder, "stubs"))
+                Folder = Path.GetDirectoryName(Folder)
+            End While
+            Return Folder
+        End Get
+    End Property
+
+    ''' <summary>
     ''' Lets the window run, as its message loop would, until Condition holds (at most 10 s).
     ''' </summary>
     Public Sub WaitFor(ByVal Condition As Func(Of Boolean))

@@ -46,10 +46,14 @@ End Class
 Public Class General
 
     ''' <summary>
-    ''' Opens the address in the system's web browser.
+    ''' Opens the address in the system's web browser (through xdg-open on Unix).
     ''' </summary>
     Public Shared Sub LaunchBrowser(ByVal Url As String)
-        Process.Start(New ProcessStartInfo(Url) With {.UseShellExecute = True})
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start(New ProcessStartInfo("xdg-open", """" & Url & """") With {.UseShellExecute = False})
+        Else
+            Process.Start(New ProcessStartInfo(Url) With {.UseShellExecute = True})
+        End If
     End Sub
 
 End Class
