@@ -13,6 +13,7 @@ if [ ${#need[@]} -gt 0 ]; then
 fi
 
 dotnet build tests/FileOps.Tests/FileOps.Tests.vbproj -nologo -v q -clp:ErrorsOnly
+dotnet build examples/VellaZaExample/VellaZaExample.vbproj -nologo -v q -clp:ErrorsOnly
 
 packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 runner="$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"

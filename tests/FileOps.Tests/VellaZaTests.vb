@@ -1,0 +1,164 @@
+Imports VellaZa.Controls
+Imports VellaZa.Controls.Collections
+
+Public Class VellaZaTests
+
+    Private Shared Function Hosted(Of T As Control)(ByVal Item As T) As Form
+        Dim Host As New Form With {.ClientSize = New Size(300, 300)}
+        Host.Controls.Add(Item)
+        Host.Show()
+        Application.DoEvents()
+        Return Host
+    End Function
+
+    Private Shared Function SampleFolder() As String
+        Dim Folder As String = NewFolder()
+        Directory.CreateDirectory(Path.Combine(Folder, "zeta", "inner"))
+        Directory.CreateDirectory(Path.Combine(Folder, "$RECYCLE.BIN"))
+        MakeFile(Folder, "alpha.txt", 42)
+        MakeFile(Folder, "desktop.ini", 1)
+        MakeFile(Path.Combine(Folder, "zeta"), "deep.bin", 7)
+        Return Folder
+    End Function
+
+    <Fact>
+    Public Sub DirectoryTreeListsFoldersFirstExpandsAndReportsClickedFiles()
+        Dim Folder As String = SampleFolder()
+        Dim Tree As New DirectoryTree
+        Dim Clicked As DirectoryTree.FileArguments
+        AddHandler Tree.FileSingleClicked, Sub(Info) Clicked = Info
+        Using Hosted(Tree)
+            Tree.Path = Folder
+            Dim Names = Function(Nodes As TreeNodeCollection) String.Join(",", Nodes.Cast(Of TreeNode)().Select(Function(n) Path.GetFileName(n.Text)))
+            Assert.Equal("zeta,alpha.txt", Names(Tree.Nodes))
+            Assert.Equal(1, Tree.Nodes(0).Nodes.Count)
+
+            Tree.Nodes(0).Expand()
+            Assert.Equal("inner,deep.bin", Names(Tree.Nodes(0).Nodes))
+
+            Tree.SelectedNode = Tree.Nodes(0).Nodes(1)
+            Assert.Equal("deep.bin", Path.GetFileName(Clicked.FileName))
+            Assert.Equal(7L, Clicked.FileSize)
+            Assert.Equal("bin", Clicked.FileExtensionWithoutDot)
+
+            Tree.SelectedNode = Tree.Nodes(0).Nodes(0)
+            Assert.Equal(Path.Combine(Folder, "zeta", "inner"), Tree.CurrentDirectory)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DirectoryTreeReportsAnInvalidPath()
+        Dim Tree As New DirectoryTree
+        Dim Failed As String = Nothing
+        AddHandler Tree.DirectoryListError, Sub(sender, Folder) Failed = Folder
+        Using Hosted(Tree)
+            Tree.Path = Path.Combine(NewFolder(), "gone")
+            Assert.Equal("Invalid path specified.", Tree.Nodes.Cast(Of TreeNode)().Single().Text)
+            Assert.Equal(Tree.Path, Failed)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FileListviewListsFoldersThenFilesAndRaisesPathChanged()
+        Dim Folder As String = SampleFolder()
+        Dim List As New VellaZa.FileListview
+        Dim Changes As New List(Of String)
+        AddHandler List.PathChanged, Sub(OldPath, NewPath) Changes.Add(OldPath & ">" & NewPath)
+        Using Hosted(List)
+            List.Path = Path.Combine(Folder, "zeta")
+            Dim Items = List.Items.Cast(Of FileListviewItem)().ToList()
+            Assert.Equal({"inner", "deep.bin"}, Items.Select(Function(i) Path.GetFileName(i.Text)))
+            Assert.Equal("Directory,File", String.Join(",", Items.Select(Function(i) i.ItemType.ToString())))
+            Assert.Equal(Path.Combine(Folder, "zeta", "deep.bin"), Items(1).FullPathAndFile)
+            List.Path = Path.Combine(Folder, "gone")
+            Assert.Empty(List.Items)
+            Assert.Equal({">" & Path.Combine(Folder, "zeta"), Path.Combine(Folder, "zeta") & ">" & Path.Combine(Folder, "gone")}, Changes)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SimpleLabelListShowsEachItemOnItsRow()
+        Dim Labels As New SimpleLabelList
+        Labels.AddItem("Name", "FileOps")
+        Labels.AddItem("Size", "12 KB")
+        Labels.DrawItems()
+        Dim Rows = Function() Labels.Controls.Cast(Of Control)().GroupBy(Function(c) c.Top).Select(Function(g) String.Join("=", g.OrderBy(Function(c) c.Left).Select(Function(c) c.Text))).OrderBy(Function(r) r).ToList()
+        Assert.Equal({"Name=FileOps", "Size=12 KB"}, Rows())
+        Labels.RemoveItem("Name")
+        Labels.DrawItems()
+        Assert.Equal({"Size=12 KB"}, Rows())
+    End Sub
+
+    <Fact>
+    Public Sub TransparentListMovesItsBarAndNamesTheSelection()
+        Dim List As New TransparentList
+        Assert.Throws(Of ArgumentOutOfRangeException)(Function() List.SelectedText)
+        For Each Name As String In {"one", "two", "three"}
+            List.AddItem(Name)
+        Next
+        Assert.Equal("one", List.SelectedText)
+        List.ListBarDown()
+        Assert.Equal("one", List.SelectedText)
+        List.ListBarUp()
+        Assert.Equal("two", List.SelectedText)
+        List.ListBarBottom()
+        List.ListBarUp()
+        Assert.Equal("three", List.SelectedText)
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(List, New Object() {New KeyEventArgs(Keys.Up)})
+        Assert.Equal("two", List.SelectedText)
+        List.ListBarTop()
+        Assert.Equal("one", List.SelectedText)
+    End Sub
+
+    <Fact>
+    Public Sub GraphicButtonShowsTheImageOfItsState()
+        Dim Button As New GraphicButton With {.Size = New Size(20, 20)}
+        Dim Swatch = Function(Fill As Color)
+                         Dim Image As New Bitmap(20, 20)
+                         Using g As Graphics = Graphics.FromImage(Image)
+                             g.Clear(Fill)
+                         End Using
+                         Return Image
+                     End Function
+        Button.NormalImage = Swatch(Color.Red)
+        Button.HoverImage = Swatch(Color.Lime)
+        Button.PressedImage = Swatch(Color.Blue)
+        Dim Shown = Function()
+                        Using Picture As New Bitmap(20, 20)
+                            Button.DrawToBitmap(Picture, New Rectangle(0, 0, 20, 20))
+                            Return Picture.GetPixel(10, 10).ToArgb()
+                        End Using
+                    End Function
+        Using Hosted(Button)
+            Assert.Equal(Color.Red.ToArgb(), Shown())
+            Button.SetButtonState = GraphicButton.ButtonState.Hover
+            Assert.Equal(Color.Lime.ToArgb(), Shown())
+            Button.SetButtonState = GraphicButton.ButtonState.Pressed
+            Assert.Equal(Color.Blue.ToArgb(), Shown())
+            Button.SetButtonState = GraphicButton.ButtonState.Normal
+            Assert.Equal(Color.Red.ToArgb(), Shown())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DraggingAControlMovesItsForm()
+        Dim Grip As New Label With {.Location = New Point(20, 40), .Size = New Size(50, 20)}
+        Using Host = Hosted(Grip)
+            Dim Offset As Point = VellaZa.Forms.Control.FormInitialiseMouseDown(New MouseEventArgs(MouseButtons.Left, 1, 10, 5, 0))
+            Assert.Equal(New Point(-10, -5), Offset)
+            Cursor.Position = New Point(500, 300)
+            VellaZa.Forms.Control.FormDragMouseMove(Offset, Grip, New MouseEventArgs(MouseButtons.Left, 0, 10, 5, 0))
+            Assert.Equal(New Point(470, 255), Host.Location)
+            Cursor.Position = New Point(600, 400)
+            VellaZa.Forms.Control.FormDragMouseMove(Offset, Grip, New MouseEventArgs(MouseButtons.Right, 0, 10, 5, 0))
+            Assert.Equal(New Point(470, 255), Host.Location)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CombineJoinsThreePartsWithSlashes()
+        Assert.Equal("a/b/c.htm", VellaZa.Web.Utility.Combine("a", "b", "c.htm"))
+        Assert.Equal("http://www.vendor.example/docs/index.htm", VellaZa.Web.Utility.Combine("http://www.vendor.example", "docs", "index.htm"))
+    End Sub
+
+End Class
