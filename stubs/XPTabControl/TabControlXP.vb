@@ -3,6 +3,20 @@
 
 Public Class TabControlXP
     Inherits System.Windows.Forms.TabControl
+
+    ''' <summary>
+    ''' When the form scales to its font, the pages are resized before their controls are
+    ''' scaled; holding the pages' layout until then keeps anchored controls from moving twice.
+    ''' </summary>
+    Protected Overrides Sub ScaleCore(ByVal dx As Single, ByVal dy As Single)
+        For Each Page As System.Windows.Forms.TabPage In Me.TabPages
+            Page.SuspendLayout()
+        Next
+        MyBase.ScaleCore(dx, dy)
+        For Each Page As System.Windows.Forms.TabPage In Me.TabPages
+            Page.ResumeLayout()
+        Next
+    End Sub
 End Class
 
 Public Class TabPageXP
