@@ -34,6 +34,8 @@ Public Class ExampleForm
         For Each Name As String In {"First", "Second", "Third"}
             List.AddItem(Name)
         Next
+        AddHandler List.MouseDown, Sub() List.Focus()
+        AddHandler List.PreviewKeyDown, Sub(sender, e) e.IsInputKey = True
         Controls.AddRange(New Control() {Tree, Files, Details, Flat, Graphic, Labels, List, DragHandle, Address})
         Tree.Path = Folder
         Files.Path = Folder
