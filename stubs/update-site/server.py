@@ -3,7 +3,8 @@
 
 Listens on 127.0.0.1 as the HTTP proxy that FileOps reaches through http_proxy, and answers
 GET http://www.vendor.example/update/PRODUCT.txt with the latest version of PRODUCT, read at
-each request from the versions file (one "product version" a line). Prints its port first.
+each request from the versions file (one "product version" a line, # for comments). Prints
+its port first.
 """
 import argparse
 import http.server
@@ -25,7 +26,7 @@ def main():
             versions = {}
             with open(args.versions) as f:
                 for line in f:
-                    if line.split():
+                    if line.split() and not line.startswith('#'):
                         name, version = line.split()[:2]
                         versions[name.lower()] = version
             if url.hostname != SITE or product is None or product.lower() not in versions:

@@ -74,6 +74,7 @@ Public Class SplitTests
                          Answering(Sub() ClickOn(Main.cmdSplit_OutputPath), Folder, DialogResult.OK))
             Assert.Equal(Folder, Main.txtSplit_OutputPath.Text)
         End Using
+        File.Delete(Path.Combine(Folder, "huge.bin"))
     End Sub
 
 End Class
