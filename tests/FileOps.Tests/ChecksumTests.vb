@@ -133,6 +133,11 @@ Public Class ChecksumTests
             Assert.Equal(File.ReadAllBytes(Part1).Concat(File.ReadAllBytes(Part2)), File.ReadAllBytes(Path.Combine(Folder, "x.bin")))
         End Using
 
+        Using Main = ShowMain(Path.Combine(Folder, "gone.md5"))
+            Assert.Equal({"No Hash Data Found: The selected checksum file doesn't appear to contain any hash data."},
+                         Answering(Sub() WaitFor(Function() Not Main.tmrCmdLineAutoVerifyChecksums.Enabled), DialogResult.OK))
+        End Using
+
         Using Main = ShowMain(Path.Combine(Folder, "notes.txt"))
             Assert.Equal("Unknown file format passed: .txt", Main.labStatus.Text)
         End Using

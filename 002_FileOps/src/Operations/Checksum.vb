@@ -213,6 +213,7 @@ Namespace Operations
 
     Friend Shared Sub ReadHashesSFV()
       Dim checksum_File As String = Main.txtChecksum_OutputFile.Text
+      If VellaZa.Suite.FileSystem.File.General.Exists(checksum_File) = False Then Return
       Dim inputHash As TextReader = System.IO.File.OpenText(checksum_File)
       Dim inputLine As String
       Dim hashSplit() As String
@@ -263,6 +264,7 @@ Namespace Operations
 
     Friend Shared Sub ReadHashesMD5()
       Dim checksum_File As String = Main.txtChecksum_OutputFile.Text
+      If VellaZa.Suite.FileSystem.File.General.Exists(checksum_File) = False Then Return
       Dim inputHash As TextReader = System.IO.File.OpenText(checksum_File)
       Dim inputLine As String
       Dim hashSplit() As String
