@@ -58,11 +58,11 @@ Public Class FileListview
         End Try
         Me.Items.Clear()
         For Each strFolder In strFolders
-            ' The parent prefix is removed from folder text. For example, "C:\Data" becomes
-            ' "C:\Data\", and "C:\Data\Docs" shows as "Docs".
+            ' The parent prefix, ending in the directory separator, is removed from folder text. For
+            ' example, "C:\Data" becomes "C:\Data\", and "C:\Data\Docs" shows as "Docs".
             strTrim = _Path
-            If strTrim.EndsWith("\") = False Then
-                strTrim += "\"
+            If strTrim.EndsWith(IO.Path.DirectorySeparatorChar) = False Then
+                strTrim += IO.Path.DirectorySeparatorChar
             End If
 
             Dim objItem As New FileListviewItem(strFolder.Replace(strTrim, ""), FileListviewItem.EnumItemType.Directory)

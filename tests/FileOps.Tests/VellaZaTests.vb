@@ -24,26 +24,32 @@ Public Class VellaZaTests
     <Fact>
     Public Sub DirectoryTreeListsFoldersFirstExpandsAndReportsClickedFiles()
         Dim Folder As String = SampleFolder()
+        Dim Started As String = Environment.CurrentDirectory
         Dim Tree As New DirectoryTree
         Dim Clicked As DirectoryTree.FileArguments
         AddHandler Tree.FileSingleClicked, Sub(Info) Clicked = Info
-        Using Hosted(Tree)
-            Tree.Path = Folder
-            Dim Names = Function(Nodes As TreeNodeCollection) String.Join(",", Nodes.Cast(Of TreeNode)().Select(Function(n) Path.GetFileName(n.Text)))
-            Assert.Equal("zeta,alpha.txt", Names(Tree.Nodes))
-            Assert.Equal(1, Tree.Nodes(0).Nodes.Count)
+        Directory.SetCurrentDirectory(Path.GetDirectoryName(Folder))
+        Try
+            Using Hosted(Tree)
+                Tree.Path = Path.GetFileName(Folder)
+                Dim Names = Function(Nodes As TreeNodeCollection) String.Join(",", Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
+                Assert.Equal("zeta,alpha.txt", Names(Tree.Nodes))
+                Assert.Equal(1, Tree.Nodes(0).Nodes.Count)
 
-            Tree.Nodes(0).Expand()
-            Assert.Equal("inner,deep.bin", Names(Tree.Nodes(0).Nodes))
+                Tree.Nodes(0).Expand()
+                Assert.Equal("inner,deep.bin", Names(Tree.Nodes(0).Nodes))
 
-            Tree.SelectedNode = Tree.Nodes(0).Nodes(1)
-            Assert.Equal("deep.bin", Path.GetFileName(Clicked.FileName))
-            Assert.Equal(7L, Clicked.FileSize)
-            Assert.Equal("bin", Clicked.FileExtensionWithoutDot)
+                Tree.SelectedNode = Tree.Nodes(0).Nodes(1)
+                Assert.Equal("deep.bin", Clicked.FileName)
+                Assert.Equal(7L, Clicked.FileSize)
+                Assert.Equal("bin", Clicked.FileExtensionWithoutDot)
 
-            Tree.SelectedNode = Tree.Nodes(0).Nodes(0)
-            Assert.Equal(Path.Combine(Folder, "zeta", "inner"), Tree.CurrentDirectory)
-        End Using
+                Tree.SelectedNode = Tree.Nodes(0).Nodes(0)
+                Assert.Equal(Path.Combine(Path.GetFileName(Folder), "zeta", "inner"), Tree.CurrentDirectory)
+            End Using
+        Finally
+            Directory.SetCurrentDirectory(Started)
+        End Try
     End Sub
 
     <Fact>
@@ -67,12 +73,37 @@ Public Class VellaZaTests
         Using Hosted(List)
             List.Path = Path.Combine(Folder, "zeta")
             Dim Items = List.Items.Cast(Of FileListviewItem)().ToList()
-            Assert.Equal({"inner", "deep.bin"}, Items.Select(Function(i) Path.GetFileName(i.Text)))
+            Assert.Equal({"inner", "deep.bin"}, Items.Select(Function(i) i.Text))
             Assert.Equal("Directory,File", String.Join(",", Items.Select(Function(i) i.ItemType.ToString())))
             Assert.Equal(Path.Combine(Folder, "zeta", "deep.bin"), Items(1).FullPathAndFile)
             List.Path = Path.Combine(Folder, "gone")
             Assert.Empty(List.Items)
             Assert.Equal({">" & Path.Combine(Folder, "zeta"), Path.Combine(Folder, "zeta") & ">" & Path.Combine(Folder, "gone")}, Changes)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FlatButtonDrawsItsTextAndBorderAndRaisesClick()
+        Dim Button As New FlatButton With {.Size = New Size(60, 30), .BackColor = Color.White, .ForeColor = Color.Black, .Font = New Font(FontFamily.GenericSansSerif, 14, FontStyle.Bold),
+            .DrawBorderStyle = FlatButton.ENum_DrawBorderStyle.BorderStyle2D, .DrawBorderColor = Color.Red}
+        Dim Clicks As Integer = 0
+        AddHandler Button.Click, Sub(sender, e) Clicks += 1
+        Dim Dark = Function()
+                       Using Picture As New Bitmap(60, 30)
+                           Button.DrawToBitmap(Picture, New Rectangle(0, 0, 60, 30))
+                           Assert.Equal(Color.Red.ToArgb(), Picture.GetPixel(0, 0).ToArgb())
+                           Return Enumerable.Range(2, 56).Sum(Function(x) Enumerable.Range(2, 26).Count(Function(y) Picture.GetPixel(x, y).GetBrightness() < 0.5))
+                       End Using
+                   End Function
+        Using Hosted(Button)
+            Assert.Equal(0, Dark())
+            Button.TextString = "WW"
+            Assert.True(Dark() > 20)
+
+            Dim Send = Sub(Msg As Integer) GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Button, New Object() {Message.Create(Button.Handle, Msg, New IntPtr(1), New IntPtr(10 Or (10 << 16)))})
+            Send(&H201)
+            Send(&H202)
+            Assert.Equal(1, Clicks)
         End Using
     End Sub
 

@@ -222,13 +222,13 @@ Partial Public Class DirectoryTree
 
             sDirectoryName = f
 
-            tmpFolders = sDirectoryName.Split("\"c)
+            tmpFolders = sDirectoryName.Split(IO.Path.DirectorySeparatorChar)
 
             iBoundary = tmpFolders.Length
 
             nodNode = New TreeNode
 
-            ' The text is the last segment after splitting on backslashes, for example
+            ' The text is the last segment after splitting on the directory separator, for example
             ' "C:\Data\a.txt" gives "a.txt".
             nodNode.Text = tmpFolders(iBoundary - 1)
             ' Every node uses image 0, and image 1 when selected, whether it is a file or a
