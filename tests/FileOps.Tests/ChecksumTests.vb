@@ -43,6 +43,13 @@ Public Class ChecksumTests
             File.Delete(Other)
             Main.cmdStart.PerformClick()
             Assert.Equal("check.txt=CRC32 Fail;MD5 Fail;SHA-1 Fail=DarkRed" & vbLf & "other.bin=File is MISSING=DarkMagenta", Statuses(Main))
+
+            Main.radChecksum_ModeCreate.Checked = True
+            Drop(Main.lvwChecksum_Files, Path.Combine(Folder, "check.txt"), Other)
+            Main.txtChecksum_OutputFile.Text = Path.Combine(Folder, "again.foc")
+            Main.cmdStart.PerformClick()
+            Assert.StartsWith("FILE:check.txt" & vbTab & "SIZE:9" & vbTab, File.ReadAllLines(Path.Combine(Folder, "again.foc")).Where(Function(l) l.StartsWith("FILE:")).Single())
+            Assert.StartsWith("Error: ", Main.lvwChecksum_Files.Items(1).SubItems(1).Text)
         End Using
     End Sub
 

@@ -78,6 +78,13 @@ Public Class JoinTests
             Main.cmdStart.PerformClick()
             Assert.EndsWith("No file parts found. Aborting reconstruction.", LogOf(Main.lvwJoinLog))
             Assert.True(Main.cmdStart.Enabled)
+
+            Dim Whole As Byte() = MakeParts(Folder, 1, 2)
+            Dim Output As String = NewFolder()
+            Main.txtJoin_FirstFile.Text = Path.Combine(Folder, "movie.avi.001")
+            Main.txtJoin_OutputPath.Text = Output
+            Main.cmdStart.PerformClick()
+            Assert.Equal(Whole, File.ReadAllBytes(Path.Combine(Output, "movie.avi")))
         End Using
     End Sub
 

@@ -39,6 +39,11 @@ Public Class SplitTests
             Main.cboSplit_Presets.SelectedIndex = 0
             Assert.Equal("1423", Main.txtSplit_SplitSize.Text)
             Assert.EndsWith("Using the current settings, there should be 3 parts.", LogOf(Main.lvwSplitLog))
+
+            Main.cboSplit_Presets.SelectedIndex = 4
+            Main.tabMain.SelectedTab = Main.pagSplit
+            Main.cmdStart.PerformClick()
+            Assert.Equal(File.ReadAllBytes(Source), File.ReadAllBytes(Source & ".001"))
         End Using
     End Sub
 
@@ -56,6 +61,16 @@ Public Class SplitTests
             Main.txtSplit_OutputPath.Text = ""
             Assert.Equal({"No Output Path Specified: You need to specify an output path for the split files."},
                          Answering(AddressOf Main.cmdStart.PerformClick, DialogResult.OK))
+
+            Dim Output As String = NewFolder()
+            Main.txtSplit_OutputPath.Text = Output
+            Main.txtSplit_SplitSize.Text = "1.5"
+            Assert.Equal({"Invalid Split Size: You need to enter the size of each part as a whole number of KB."},
+                         Answering(AddressOf Main.cmdStart.PerformClick, DialogResult.OK))
+            Assert.True(Main.cmdStart.Enabled AndAlso Main.cmdClose.Enabled)
+            Main.txtSplit_SplitSize.Text = "1"
+            Main.cmdStart.PerformClick()
+            Assert.Equal(File.ReadAllBytes(Main.txtSplit_File.Text), File.ReadAllBytes(Path.Combine(Output, "here.bin.001")))
         End Using
     End Sub
 

@@ -329,10 +329,11 @@ Namespace Forms
             dlgOpen.Filter = "All Files (*.*)|*.*"
             If dlgOpen.ShowDialog() = DialogResult.OK Then
                 txtSplit_File.Text = dlgOpen.FileName
-                ' InputFilename must be set before SplitSize, whose setter counts the parts. The
-                ' size text must hold a whole number, or Convert.ToInt64 throws.
+                ' InputFilename must be set before SplitSize, whose setter counts the parts. Until
+                ' the size text holds a whole number of at least 1 KB, no parts are counted.
                 Me.Split.InputFilename = txtSplit_File.Text
-                Me.Split.SplitSize = System.Convert.ToInt64(txtSplit_SplitSize.Text)
+                Dim SizeKB As Long
+                If Long.TryParse(txtSplit_SplitSize.Text, SizeKB) AndAlso SizeKB > 0 Then Me.Split.SplitSize = SizeKB Else Me.Split.TotalSplitParts = 0
 
                 ' The file's own folder is used only when no output path has been chosen yet, so
                 ' an earlier choice is kept.
@@ -569,6 +570,8 @@ Namespace Forms
                 MessageBox.Show("Checksum files will now be processed with FileOps." & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "There was an error while trying to register FileOps for .001 part file shell integration.", "Shell Integration", MessageBoxButtons.OK, MessageBoxIcon.Information)
             ElseIf status_file_join Then
                 MessageBox.Show(".001 part files will now be processed with FileOps." & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "There was an error while trying to register FileOps for checksum shell integration.", "Shell Integration", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Else
+                MessageBox.Show("There was an error while trying to register FileOps for checksum and .001 part file shell integration.", "Shell Integration", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
         End Sub
 

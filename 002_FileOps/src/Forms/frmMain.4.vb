@@ -56,15 +56,20 @@ Partial Public Class frmMain
         Select Case DirectCast(tabMain.SelectedTab.Tag, String) 'determine which tab is currently the focused one, and act on it as specified in the code below
             Case "Join"
                 If CheckJoinRequirements() Then
+                    ' The boxes may have been typed in, so the join reads them as they are now.
+                    Join.InputFile = txtJoin_FirstFile.Text
+                    Join.OutputFile = System.IO.Path.Combine(txtJoin_OutputPath.Text, System.IO.Path.GetFileNameWithoutExtension(txtJoin_FirstFile.Text))
                     Join.Perform()
                 End If
             Case "Join - Mixed"
                 StartJoinMixed()
             Case "Split"
-                ' The split size must be set on Split before Perform. ToInt64 only accepts
-                ' whole-number text such as "104857600".
-                Me.Split.SplitSize = ToInt64(txtSplit_SplitSize.Text)
+                ' The file, folder and split size are set on Split before Perform, once
+                ' CheckSplitRequirements has found a whole-number size such as "1423".
                 If Me.CheckSplitRequirements Then
+                    Me.Split.InputFilename = txtSplit_File.Text
+                    Me.Split.OutputDirectory = txtSplit_OutputPath.Text
+                    Me.Split.SplitSize = ToInt64(txtSplit_SplitSize.Text)
                     Me.Split.Perform()
                 End If
             Case "Checksum"
@@ -215,11 +220,12 @@ Partial Public Class frmMain
 
 #Region "Requirement Checks"
     ''' <summary>
-    ''' Stops at the first failing check with a message box. Only the source file's presence and a
-    ''' non-empty output path are checked; the split size is not.
+    ''' Stops at the first failing check with a message box: the source file's presence, a
+    ''' non-empty output path and a split size of at least 1 KB.
     ''' </summary>
     Private Function CheckSplitRequirements() As Boolean
         Dim File As System.IO.FileInfo
+        Dim SizeKB As Long
         If txtSplit_File.Text.Length = 0 Then
             MessageBox.Show("You need to select the file to be split.", "No File Selected For Splitting", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return False
@@ -235,6 +241,10 @@ Partial Public Class frmMain
         End If
         If txtSplit_OutputPath.Text.Length = 0 Then
             MessageBox.Show("You need to specify an output path for the split files.", "No Output Path Specified", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return False
+        End If
+        If Not Long.TryParse(txtSplit_SplitSize.Text, SizeKB) OrElse SizeKB < 1 Then
+            MessageBox.Show("You need to enter the size of each part as a whole number of KB.", "Invalid Split Size", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return False
         End If
         Return True

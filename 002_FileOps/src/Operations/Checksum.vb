@@ -63,28 +63,33 @@ Namespace Operations
       For i As Integer = 0 To n
         fileName = Main.lvwChecksum_Files.Items(i).Text
         fullFileName = Path.Combine(CurrentDirectory, fileName)
-        Dim fileInfo As New FileInfo(fullFileName)
-        ' Only the bare file name is stored, so the list must sit in the same folder as the files
-        ' it describes; Verify resolves names against the list file's folder.
-        hashes = "FILE:" & Path.GetFileName(fileName) & vbTab & "SIZE:" & CType(fileInfo.Length, String) & vbTab
+        Try
+          Dim fileInfo As New FileInfo(fullFileName)
+          ' Only the bare file name is stored, so the list must sit in the same folder as the files
+          ' it describes; Verify resolves names against the list file's folder.
+          hashes = "FILE:" & Path.GetFileName(fileName) & vbTab & "SIZE:" & CType(fileInfo.Length, String) & vbTab
 
-        Main.lvwChecksum_Files.Items(i).EnsureVisible()
-        Main.lvwChecksum_Files.Items(i).SubItems(1).Text = "Creating hash(es).."
+          Main.lvwChecksum_Files.Items(i).EnsureVisible()
+          Main.lvwChecksum_Files.Items(i).SubItems(1).Text = "Creating hash(es).."
 
-        ' Lets the list repaint between files, since hashing runs on the UI thread.
-        Application.DoEvents()
+          ' Lets the list repaint between files, since hashing runs on the UI thread.
+          Application.DoEvents()
 
-        If create_CRC32 Then hashes += "CRC32:" & crc.CRC(fullFileName) & vbTab
-        If create_MD5 Then hashes += "MD5:" & MD5Hash(fullFileName) & vbTab
-        If create_SHA1 Then hashes += "SHA1:" & Sha1Hash(fullFileName) & vbTab
+          If create_CRC32 Then hashes += "CRC32:" & crc.CRC(fullFileName) & vbTab
+          If create_MD5 Then hashes += "MD5:" & MD5Hash(fullFileName) & vbTab
+          If create_SHA1 Then hashes += "SHA1:" & Sha1Hash(fullFileName) & vbTab
 
-        Main.lvwChecksum_Files.Items(i).SubItems(1).Text = "Hash(es) created."
+          Main.lvwChecksum_Files.Items(i).SubItems(1).Text = "Hash(es) created."
 
-        Application.DoEvents()
+          Application.DoEvents()
 
-        ' Every field appended above ends in a tab, so the last character is dropped; e.g.
-        ' "FILE:a.txt\tSIZE:12\tCRC32:X\t" is written as "FILE:a.txt\tSIZE:12\tCRC32:X".
-        outputHash.WriteLine(hashes.Substring(0, hashes.Length - 1))
+          ' Every field appended above ends in a tab, so the last character is dropped; e.g.
+          ' "FILE:a.txt\tSIZE:12\tCRC32:X\t" is written as "FILE:a.txt\tSIZE:12\tCRC32:X".
+          outputHash.WriteLine(hashes.Substring(0, hashes.Length - 1))
+        Catch ex As Exception
+          ' A file that is missing or cannot be read gets no line; its status shows why.
+          Main.lvwChecksum_Files.Items(i).SubItems(1).Text = "Error: " & ex.Message
+        End Try
       Next
       outputHash.Flush()
       outputHash.Close()
@@ -297,9 +302,11 @@ Namespace Operations
                 fileName += " " & hashSplit(fileNameStart)
               Next
               fileName = fileName.Substring(1)  'remove leading space character
-            Else
+            ElseIf hashSplit.GetLength(0) = 2 Then
               fileName = hashSplit(1)
-            End If 'file with multiple spaces in name, otherwise 1
+            Else
+              Continue While
+            End If 'file with multiple spaces in name, otherwise 1; a line without a name is skipped
             ' Drops the "*" binary-mode marker from md5sum-style lines.
             hash.Filename = fileName.Replace("*", "")
             hash.MD5 = hashSplit(0)

@@ -154,54 +154,57 @@ Public Class Join
 
     RaiseEvent JoiningStarted()
 
-    For CurrentFilepartReadIndex = 0 To FileParts.Count - 1
-      InputFilepart = FileParts.Item(CurrentFilepartReadIndex)
-      InputFilestream = New IO.FileStream(InputFilepart, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
-      InputBinaryReadStream = New IO.BinaryReader(InputFilestream)
-      InputFilepartLength = InputFilestream.Length
+    Try
+      For CurrentFilepartReadIndex = 0 To FileParts.Count - 1
+        InputFilepart = FileParts.Item(CurrentFilepartReadIndex)
+        InputFilestream = New IO.FileStream(InputFilepart, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
+        InputBinaryReadStream = New IO.BinaryReader(InputFilestream)
+        InputFilepartLength = InputFilestream.Length
 
-      RaiseEvent JoiningProgress(InputFilepart, CurrentFilepartReadIndex + 1, FileParts.Count)
+        RaiseEvent JoiningProgress(InputFilepart, CurrentFilepartReadIndex + 1, FileParts.Count)
 
 
-      ' BytesLeft holds the bytes already copied from this part. A 150000-byte part is copied as
-      ' 65536, 65536 and 18928 bytes, and an empty part ends after one zero-length pass.
-      Do While Not Done
-        If InputFilepartLength - BytesLeft > CacheLimit Then
-          ToRead = CacheLimit
-        Else
-          ToRead = InputFilepartLength - BytesLeft
+        ' BytesLeft holds the bytes already copied from this part. A 150000-byte part is copied as
+        ' 65536, 65536 and 18928 bytes, and an empty part ends after one zero-length pass.
+        Do While Not Done
+          If InputFilepartLength - BytesLeft > CacheLimit Then
+            ToRead = CacheLimit
+          Else
+            ToRead = InputFilepartLength - BytesLeft
+          End If
+
+          ' Read may return fewer bytes than asked for, and 0 only past the end of the part.
+          ToRead = InputBinaryReadStream.Read(Data, 0, ToRead)
+          If ToRead = 0 AndAlso BytesLeft < InputFilepartLength Then Throw New IO.EndOfStreamException()
+          OutputBinaryWriteStream.Write(Data, 0, ToRead)
+
+          BytesLeft += ToRead
+
+          If BytesLeft = InputFilepartLength Then
+            Done = True
+          End If
+        Loop
+
+        ' Reset per part so the next part is read from its start.
+        Done = False
+        BytesLeft = 0
+        ToRead = 0
+
+        If InputBinaryReadStream IsNot Nothing Then
+          InputBinaryReadStream.Close()
         End If
-
-        InputBinaryReadStream.Read(Data, 0, ToRead)
-        OutputBinaryWriteStream.Write(Data, 0, ToRead)
-
-        BytesLeft += ToRead
-
-        If BytesLeft = InputFilepartLength Then
-          Done = True
+        If InputFilestream IsNot Nothing Then
+          InputFilestream.Close()
         End If
-      Loop
-
-      ' Reset per part so the next part is read from its start.
-      Done = False
-      BytesLeft = 0
-      ToRead = 0
-
-      If InputBinaryReadStream IsNot Nothing Then
-        InputBinaryReadStream.Close()
-      End If
-      If InputFilestream IsNot Nothing Then
-        InputFilestream.Close()
-      End If
-    Next
-
-
-    ' Parts are deleted only after every part has been copied, while the output is still open.
-    If DeleteParts Then
-      For Each CurrentFilepart As String In FileParts
-        File.General.Delete(CurrentFilepart)
       Next
-    End If
+    Catch ex As Exception
+      ' A part that cannot be opened, read or written, such as on a full disk, ends the join with
+      ' JoiningError; the parts are kept.
+      If InputFilestream IsNot Nothing Then InputFilestream.Close()
+      OutputFilestream.Close()
+      RaiseEvent JoiningError(InputFilepart, "Join error: " & ex.Message)
+      Exit Sub
+    End Try
 
     If InputBinaryReadStream IsNot Nothing Then
       InputBinaryReadStream.Close()
@@ -222,6 +225,13 @@ Public Class Join
     End If
     If OutputBinaryWriteStream IsNot Nothing Then
       OutputBinaryWriteStream = Nothing
+    End If
+
+    ' Parts are deleted only after every part has been copied and the output has been closed.
+    If DeleteParts Then
+      For Each CurrentFilepart As String In FileParts
+        File.General.Delete(CurrentFilepart)
+      Next
     End If
 
     RaiseEvent JoiningFinished(Me.DeleteParts)

@@ -90,11 +90,11 @@ Public Class SpaceFill
     For Each Directory As String In Sources
       Dirfiles = Path.RecurseDirectory(Directory, Nothing)
 
-      For Each File As FileNfo In Files
+      For Each File As String In Dirfiles
         Dim Fileinfo As IO.FileInfo
-        Fileinfo = New System.IO.FileInfo(File.Filename)
+        Fileinfo = New System.IO.FileInfo(File)
 
-        Files.Add(File)
+        Files.Add(New FileNfo(File, Fileinfo.Length))
       Next
     Next
   End Sub

@@ -66,47 +66,61 @@ Public Class Core
     Dim CurrentFilePartNo As Integer
     Dim CurrentFilePartName As String
     Dim CompletedBytes, BytesLeft, ToRead As Long
-    ' Sized to hold a whole part (SplitSize * 1024 + 1 bytes), so each part is read in one call.
-    Dim Data() As Byte = New Byte(SplitSize * 1024) {}
-    Dim Completed As Boolean = False
     Dim CacheLimit As Long = ((64) * 1024)
+    ' Holds CacheLimit bytes; each part is copied in blocks of at most that size.
+    Dim Data() As Byte = New Byte(CacheLimit - 1) {}
+    Dim Completed As Boolean = False
     Dim TotalSplitBytes As Long = _SplitSize * 1024
 
     RaiseEvent SplitStarted()
-    While Not Completed
-      CurrentFilePartNo += 1
-      CurrentFilePartName = IO.Path.Combine(OutputDirectory, IO.Path.GetFileName(InputFilename) & "." & Format(CurrentFilePartNo, "000"))
+    Try
+      While Not Completed
+        CurrentFilePartNo += 1
+        CurrentFilePartName = IO.Path.Combine(OutputDirectory, IO.Path.GetFileName(InputFilename) & "." & Format(CurrentFilePartNo, "000"))
 
-      ofstream = New IO.FileStream(CurrentFilePartName, IO.FileMode.Create, IO.FileAccess.Write, IO.FileShare.None)
-      obstream = New IO.BinaryWriter(ofstream)
+        ofstream = New IO.FileStream(CurrentFilePartName, IO.FileMode.Create, IO.FileAccess.Write, IO.FileShare.None)
+        obstream = New IO.BinaryWriter(ofstream)
 
-      ' The last part takes the remainder. A 2500 KB file in 1024 KB parts gives 1024, 1024 and
-      ' 452 KB.
-      If InputFilesize - CompletedBytes >= TotalSplitBytes Then
-        ToRead = TotalSplitBytes
-      Else
-        ToRead = InputFilesize - CompletedBytes
-      End If
+        ' The last part takes the remainder. A 2500 KB file in 1024 KB parts gives 1024, 1024 and
+        ' 452 KB.
+        If InputFilesize - CompletedBytes >= TotalSplitBytes Then
+          ToRead = TotalSplitBytes
+        Else
+          ToRead = InputFilesize - CompletedBytes
+        End If
 
-      ibstream.Read(Data, 0, ToRead)
-      obstream.Write(Data, 0, ToRead)
+        ' Read may return fewer bytes than asked for, and 0 only past the end of the file.
+        BytesLeft = ToRead
+        Do While BytesLeft > 0
+          Dim Count As Integer = ibstream.Read(Data, 0, Math.Min(BytesLeft, CacheLimit))
+          If Count = 0 Then Throw New IO.EndOfStreamException()
+          obstream.Write(Data, 0, Count)
+          BytesLeft -= Count
+        Loop
 
-      obstream.Flush()
-      ofstream.Flush()
-      obstream.Close()
-      ofstream.Close()
+        obstream.Flush()
+        ofstream.Flush()
+        obstream.Close()
+        ofstream.Close()
 
-      CompletedBytes += ToRead
+        CompletedBytes += ToRead
 
-      RaiseEvent SplitProgress(_InputFilename, CurrentFilePartNo)
+        RaiseEvent SplitProgress(_InputFilename, CurrentFilePartNo)
 
-      ' An empty input still produces one empty .001 part before the loop ends.
-      If CompletedBytes = InputFilesize Then
-        Completed = True
-      End If
-    End While
-    ibstream.Close()
-    ifstream.Close()
+        ' An empty input still produces one empty .001 part before the loop ends.
+        If CompletedBytes = InputFilesize Then
+          Completed = True
+        End If
+      End While
+    Catch ex As Exception
+      ' A part that cannot be written, such as on a full disk, ends the split with SplitError.
+      If obstream IsNot Nothing Then obstream.Close()
+      RaiseEvent SplitError(ex.Message)
+      Exit Sub
+    Finally
+      ibstream.Close()
+      ifstream.Close()
+    End Try
 
     ' Reads the checkbox on the main form directly.
     If Common.Forms.Main.chkSplit_CreateBatchFile.Checked Then

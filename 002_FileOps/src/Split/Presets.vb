@@ -25,16 +25,18 @@ Public Class Presets
       If cValue.Length > 1 AndAlso cValue.IndexOf(vbTab) > 0 Then
         Dim cValues() As String = cValue.Split(Chr(9))
 
-        ' An unknown unit keeps the previous line's unit, or KiloBytes for the first line.
-        Select Case cValues(2).ToUpper()
+        ' An unknown or missing unit keeps the previous line's unit, or KiloBytes for the first
+        ' line.
+        Select Case If(cValues.Length > 2, cValues(2), "").ToUpper()
           Case "KB" : sizeType = Collection.Enum_SizeType.KiloBytes
           Case "MB" : sizeType = Collection.Enum_SizeType.MegaBytes
         End Select
 
-        ' CLng throws on a non-numeric size, and a line with fewer than three fields fails on the
-        ' index.
-        cMySplitItem = New Collection(cValues(0), CLng(cValues(1)), sizeType)
-        List.Add(cMySplitItem)
+        ' A line whose size is not a number is skipped.
+        If IsNumeric(cValues(1)) Then
+          cMySplitItem = New Collection(cValues(0), CLng(cValues(1)), sizeType)
+          List.Add(cMySplitItem)
+        End If
       End If
     End While
 
