@@ -43,12 +43,12 @@ Public Class FileListview
         Dim strOldDrive As String
         Dim strNewDrive As String
 
-        strOldDrive = System.IO.Path.GetPathRoot(_Path)
         Dim strFolder As String
         Dim strTrim As String = ""
-        ' A missing or unreadable path leaves the array empty, so the list is cleared and shows
-        ' nothing instead of throwing.
+        ' A missing, unreadable or malformed path leaves the array empty, so the list is cleared
+        ' and shows nothing instead of throwing.
         Try
+            strOldDrive = System.IO.Path.GetPathRoot(_Path)
             strFolders = Directory.GetDirectories(_Path)
         Catch e As Exception
         End Try
@@ -56,6 +56,7 @@ Public Class FileListview
             strFiles = Directory.GetFiles(_Path)
         Catch e As Exception
         End Try
+        Me.BeginUpdate()
         Me.Items.Clear()
         For Each strFolder In strFolders
             ' The parent prefix, ending in the directory separator, is removed from folder text. For

@@ -97,6 +97,16 @@ Public Class VellaZaTests
                    End Function
         Using Hosted(Button)
             Assert.Equal(0, Dark())
+            For Each Style In {FlatButton.ENum_DrawBorderStyle.BorderStyle2D, FlatButton.ENum_DrawBorderStyle.BorderStyle3D}
+                Button.DrawBorderStyle = Style
+                Using Picture As New Bitmap(60, 30), Canvas As Graphics = Graphics.FromImage(Picture)
+                    Canvas.Clear(Color.White)
+                    GetType(FlatButton).GetMethod("OnPaint", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Button, New Object() {New PaintEventArgs(Canvas, New Rectangle(20, 10, 20, 10))})
+                    Assert.Equal(Color.White.ToArgb(), Picture.GetPixel(20, 10).ToArgb())
+                    Assert.NotEqual(Color.White.ToArgb(), Picture.GetPixel(0, 0).ToArgb())
+                End Using
+            Next
+            Button.DrawBorderStyle = FlatButton.ENum_DrawBorderStyle.BorderStyle2D
             Button.TextString = "WW"
             Assert.True(Dark() > 20)
 
@@ -135,10 +145,24 @@ Public Class VellaZaTests
         List.ListBarBottom()
         List.ListBarUp()
         Assert.Equal("three", List.SelectedText)
-        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(List, New Object() {New KeyEventArgs(Keys.Up)})
+        Dim Press = Function(Key As Keys)
+                        Dim e As New KeyEventArgs(Key)
+                        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(List, New Object() {e})
+                        Return e.Handled
+                    End Function
+        Assert.True(Press(Keys.Up))
         Assert.Equal("two", List.SelectedText)
         List.ListBarTop()
         Assert.Equal("one", List.SelectedText)
+        Assert.True(Press(Keys.Down))
+        Assert.Equal("two", List.SelectedText)
+        Assert.False(Press(Keys.A))
+        Assert.Equal("two", List.SelectedText)
+
+        List.ListBarBottom()
+        List.ClearItems()
+        List.AddItem("solo")
+        Assert.Equal("solo", List.SelectedText)
     End Sub
 
     <Fact>
@@ -168,6 +192,13 @@ Public Class VellaZaTests
             Assert.Equal(Color.Blue.ToArgb(), Shown())
             Button.SetButtonState = GraphicButton.ButtonState.Normal
             Assert.Equal(Color.Red.ToArgb(), Shown())
+
+            Button.NormalImage = Nothing
+            Button.DrawToolBarStyle = True
+            Button.SetButtonState = GraphicButton.ButtonState.Hover
+            Assert.Equal(Color.Lime.ToArgb(), Shown())
+            Button.SetButtonState = GraphicButton.ButtonState.Pressed
+            Assert.NotEqual(Color.Lime.ToArgb(), Shown())
         End Using
     End Sub
 

@@ -221,7 +221,9 @@ Public Class FlatButton
                     xS = Width - e.Graphics.MeasureString(_TextString, Font).Width
                     yS = Height - e.Graphics.MeasureString(_TextString, Font).Height
             End Select
-            e.Graphics.DrawString(_TextString, Font, New SolidBrush(Me.ForeColor), xS, yS)
+            Using TextBrush As New SolidBrush(Me.ForeColor)
+                e.Graphics.DrawString(_TextString, Font, TextBrush, xS, yS)
+            End Using
         End If
 
 
@@ -403,20 +405,19 @@ Public Class FlatButton
         ' The area starts one pixel outside the top-left corner. The brush uses the same
         ' rectangle, so the gradient spans the whole filled area.
         Dim r As New System.Drawing.Rectangle(-1, -1, Me.Width + 1, Me.Height + 1)
-        Dim tBrush As New Drawing2D.LinearGradientBrush(r, _GradientStart, _GradientEnd, _GradientDirection)
-
-        e.Graphics.FillRectangle(tBrush, -1, -1, Me.Width + 1, Me.Height + 1)
+        Using tBrush As New Drawing2D.LinearGradientBrush(r, _GradientStart, _GradientEnd, _GradientDirection)
+            e.Graphics.FillRectangle(tBrush, -1, -1, Me.Width + 1, Me.Height + 1)
+        End Using
     End Sub
 
     Private Sub DrawBorder2D(ByVal e As PaintEventArgs)
-        ' The border follows the clip rectangle. Setters and focus changes invalidate the whole
-        ' control, so on those repaints the border runs round the full client area.
-        ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, _DrawBorderColor, _DrawBorder2DStyles)
+        ' The border runs round the full client area, whatever part of the control is repainted.
+        ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, _DrawBorderColor, _DrawBorder2DStyles)
     End Sub
     Private Sub DrawBorder3D(ByVal e As PaintEventArgs)
         ' DrawBorderColor has no effect here. The 3D border uses system colours for the chosen
         ' style.
-        ControlPaint.DrawBorder3D(e.Graphics, e.ClipRectangle, _DrawBorder3DStyles)
+        ControlPaint.DrawBorder3D(e.Graphics, Me.ClientRectangle, _DrawBorder3DStyles)
     End Sub
     ' the real meat - the heart of this control
     Private Sub doDrawFocusRectangle(ByVal e As PaintEventArgs)

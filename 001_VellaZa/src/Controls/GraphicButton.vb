@@ -94,7 +94,7 @@ Public Class GraphicButton
                 'only draw the image in here if it's not a toolbar style button
                 ' Draw the image : DRAW EXACT AREA
                 e.Graphics.DrawImage(_currentImage, ImageX, ImageY, _currentImage.Width, _currentImage.Height)
-            Else
+            ElseIf _NormalImage IsNot Nothing Then
                 ControlPaint.DrawImageDisabled(e.Graphics, _NormalImage, ImageX, ImageY, Color.Transparent)
             End If
 
@@ -103,9 +103,8 @@ Public Class GraphicButton
 
             If (_IsHovering AndAlso _currentImage IsNot Nothing) Then 'draw mouse over
 
-                ' Sized from the clip rectangle, which covers the whole control after a plain
-                ' Invalidate().
-                Dim r1b As New Rectangle(0, 0, e.ClipRectangle.Width - 1, e.ClipRectangle.Height - 1)
+                ' Sized from the control, whatever part of it is repainted.
+                Dim r1b As New Rectangle(0, 0, Width - 1, Height - 1)
 
                 Dim lg As New Drawing2D.LinearGradientBrush(r1b, System.Drawing.SystemColors.ControlLightLight, System.Drawing.SystemColors.Control, Drawing2D.LinearGradientMode.Vertical)
 
@@ -136,13 +135,13 @@ Public Class GraphicButton
             ' covers the hover look.
             If (_IsPressed AndAlso _currentImage IsNot Nothing) Then 'draw mouse down
 
-                Dim r1b As New Rectangle(0, 0, e.ClipRectangle.Width - 1, e.ClipRectangle.Height - 1)
+                Dim r1b As New Rectangle(0, 0, Width - 1, Height - 1)
 
                 ' The gradient runs the other way from hover so the button looks pushed in.
                 Dim lg As New Drawing2D.LinearGradientBrush(r1b, System.Drawing.SystemColors.Control, System.Drawing.SystemColors.ControlLightLight, Drawing2D.LinearGradientMode.Vertical)
                 e.Graphics.FillRectangle(lg, r1b)
 
-                ControlPaint.DrawImageDisabled(e.Graphics, _NormalImage, ImageX, ImageY, Color.Transparent)
+                If _NormalImage IsNot Nothing Then ControlPaint.DrawImageDisabled(e.Graphics, _NormalImage, ImageX, ImageY, Color.Transparent)
 
                 ControlPaint.DrawVisualStyleBorder(e.Graphics, r1b)
                 e.Graphics.FillRectangle(New SolidBrush(SystemColors.Control), 0, 0, 1, 1)
@@ -170,6 +169,7 @@ Public Class GraphicButton
         ' Drawn in addition to BorderStyle. With FixedSingle the same rectangle is drawn twice
         ' with the same pen.
         If _DrawBorder Then e.Graphics.DrawRectangle(pen1, r1) ' custom selection border 
+        pen1.Dispose()
 
     End Sub
 

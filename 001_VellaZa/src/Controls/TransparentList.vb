@@ -107,9 +107,16 @@ Public Class TransparentList
 
 #Region "KEY"
 
+    ''' <summary>
+    ''' The up and down arrows move the bar one row up or down; other keys are left to the form.
+    ''' </summary>
     Private Sub TransparentList_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
-        ListBarDown()
+        Select Case e.KeyCode
+            Case Keys.Up : ListBarDown()
+            Case Keys.Down : ListBarUp()
+            Case Else : Return
+        End Select
         e.Handled = True
     End Sub
 
@@ -145,10 +152,12 @@ Public Class TransparentList
     End Sub
 
     ''' <summary>
-    ''' _currentY keeps its value and no repaint is queued. The next paint draws no rows and no bar.
+    ''' The bar goes back to the first row and no repaint is queued. The next paint draws no rows
+    ''' and no bar.
     ''' </summary>
     Public Sub ClearItems()
         _itemsList.Clear()
+        _currentY = 0
     End Sub
 
 #End Region
