@@ -3,8 +3,8 @@
 # The stand-ins in stubs/ take the place of the update site, the browser, 7-Zip and WinRAR.
 set -euo pipefail
 root=$(cd "$(dirname "$0")/.." && pwd)
-exe="$root/002_FileOps/src/bin/Debug/net48/FileOps.exe"
-[ -f "$exe" ] || dotnet build "$root/002_FileOps/src/FileOps.vbproj" -nologo -v q -clp:ErrorsOnly >&2
+exe="$root/src/FileOps/bin/Debug/net48/FileOps.exe"
+[ -f "$exe" ] || dotnet build "$root/src/FileOps/FileOps.vbproj" -nologo -v q -clp:ErrorsOnly >&2
 
 # 7-Zip and WinRAR, registered where FileOps looks for them (Mono keeps the registry in files).
 csharp -e "Microsoft.Win32.Registry.SetValue(@\"HKEY_LOCAL_MACHINE\\Software\\7-Zip\", \"Path\", \"$root/stubs/7-Zip\"); Microsoft.Win32.Registry.SetValue(@\"HKEY_LOCAL_MACHINE\\Software\\Microsoft\\Windows\\CurrentVersion\\App Paths\\WinRAR.exe\", \"\", \"$root/stubs/WinRAR/WinRAR.exe\");"
