@@ -285,11 +285,11 @@ Partial Public Class frmMain
         ' GetDirectoryName returns Nothing for a root path such as C:\, so no suggestion is made
         ' there.
         If Path Is Nothing Or Filename Is Nothing Then Return
-        Dim tmpPath As String = System.IO.Path.Combine(Path, Filename)
-        If File.General.Exists(tmpPath) Then Return
-        Me.txtJoinMixed_OutputFile.Text = tmpPath
+        Dim outputFile As String = System.IO.Path.Combine(Path, Filename)
+        If File.General.Exists(outputFile) Then Return
+        Me.txtJoinMixed_OutputFile.Text = outputFile
         ' Caret at the end so a long path shows its file name.
-        Me.txtJoinMixed_OutputFile.SelectionStart = tmpPath.Length
+        Me.txtJoinMixed_OutputFile.SelectionStart = outputFile.Length
         Me.txtJoinMixed_OutputFile.SelectionLength = 0
     End Sub
 

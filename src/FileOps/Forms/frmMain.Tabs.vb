@@ -65,8 +65,8 @@ Namespace Forms
 #Region " Start up Parameter Handling "
 
         Private Sub HandlePars()
-            Dim components As String = ""
-            Dim pars As String = ""
+            Dim passedFile As String = ""
+            Dim extension As String = ""
 
             ' Only the second parameter is read as a file to open. A single parameter ending in
             ' ".exe" means no file was passed, so nothing else is done.
@@ -75,17 +75,17 @@ Namespace Forms
             End If
 
             If Startup.Parameters.Length >= 2 Then
-                components = Startup.Parameters(1)
+                passedFile = Startup.Parameters(1)
             End If
 
-            If components.Length > 0 Then
+            If passedFile.Length > 0 Then
 
                 ' The extension is lower-cased so that ".SFV" and ".sfv" match the same case.
-                pars = IO.Path.GetExtension(components).ToLower
+                extension = IO.Path.GetExtension(passedFile).ToLower
 
-                Select Case pars
+                Select Case extension
                     Case ".foc", ".sfv", ".md5", ".lst"
-                        txtChecksum_OutputFile.Text = components
+                        txtChecksum_OutputFile.Text = passedFile
                         tabMain.SelectedTab = pagChecksum
                         UpdateChecksumFileState()
                         ' DoEvents lets the tab switch and the new text paint before the timer is
@@ -96,8 +96,8 @@ Namespace Forms
                         ' form is running.
                         tmrCmdLineAutoVerifyChecksums.Enabled = True
                     Case ".001"
-                        txtJoin_FirstFile.Text = components
-                        txtJoin_OutputPath.Text = IO.Path.GetDirectoryName(components)
+                        txtJoin_FirstFile.Text = passedFile
+                        txtJoin_OutputPath.Text = IO.Path.GetDirectoryName(passedFile)
                         tabMain.SelectedTab = pagJoin
                         Application.DoEvents()
                         Me.Join.InputFile = txtJoin_FirstFile.Text
@@ -114,7 +114,7 @@ Namespace Forms
                         ' finish first.
                         tmrCmdLineAutoJoinFiles.Enabled = True
                     Case Else
-                        Feedback.Status("Unknown file format passed: " & pars)
+                        Feedback.Status("Unknown file format passed: " & extension)
                 End Select
 
             End If
@@ -159,12 +159,12 @@ Namespace Forms
         End Sub
 
         Private Sub txtJoin_FirstFile_DragDrop(ByVal sender As System.Object, ByVal e As DragEventArgs) Handles txtJoin_FirstFile.DragDrop
-            Dim components() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
+            Dim droppedFiles() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
 
             ' Only the first dropped path is used. A shortcut is refused rather than resolved.
-            If Not components(0).ToLower.EndsWith(".lnk") Then
-                txtJoin_FirstFile.Text = components(0)
-                txtJoin_OutputPath.Text = IO.Path.GetDirectoryName(components(0))
+            If Not droppedFiles(0).ToLower.EndsWith(".lnk") Then
+                txtJoin_FirstFile.Text = droppedFiles(0)
+                txtJoin_OutputPath.Text = IO.Path.GetDirectoryName(droppedFiles(0))
                 Me.Join.InputFile = txtJoin_FirstFile.Text
                 Me.Join.OutputFile = IO.Path.Combine(IO.Path.GetDirectoryName(txtJoin_FirstFile.Text), IO.Path.GetFileNameWithoutExtension(txtJoin_FirstFile.Text))
                 FileOps.Logging.Join.Add(IO.Path.GetFileNameWithoutExtension(txtJoin_FirstFile.Text) & " has " & Me.Join.GetFileParts.ToString & " file parts for joining.")
@@ -223,14 +223,14 @@ Namespace Forms
 
         Private Sub lvwJoinedMixed_SourceFiles_DragDrop(ByVal sender As System.Object, ByVal e As DragEventArgs) Handles lvwJoinedMixed_SourceFiles.DragDrop
             Dim shortcut As Boolean = False
-            Dim components() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
-            Dim component As String
+            Dim droppedFiles() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
+            Dim droppedFile As String
 
             ' Files are added in drop order, which becomes the join order until they are moved.
-            For i = 0 To components.Length - 1
-                component = components(i)
-                If Not component.ToLower.EndsWith(".lnk") Then
-                    lvwJoinedMixed_SourceFiles.Items.Add(component)
+            For i = 0 To droppedFiles.Length - 1
+                droppedFile = droppedFiles(i)
+                If Not droppedFile.ToLower.EndsWith(".lnk") Then
+                    lvwJoinedMixed_SourceFiles.Items.Add(droppedFile)
                 Else
                     shortcut = True
                 End If
@@ -240,8 +240,8 @@ Namespace Forms
             ' dropped.
             If shortcut Then
                 MessageBox.Show("Please drop the actual file(s) themselves and not their shortcuts." & Chr(13) & Chr(10) & "Any non-shortcuts have been added.", "Shortcut(s) Detected", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            ElseIf components.Length > 0 Then
-                CreateJoinMixedOutputFilename(components(0))
+            ElseIf droppedFiles.Length > 0 Then
+                CreateJoinMixedOutputFilename(droppedFiles(0))
             End If
 
         End Sub
@@ -263,9 +263,9 @@ Namespace Forms
         End Sub
 
         Private Sub txtJoinMixed_OutputFile_DragDrop(ByVal sender As System.Object, ByVal e As DragEventArgs) Handles txtJoinMixed_OutputFile.DragDrop
-            Dim components() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
-            If Not components(0).ToLower.EndsWith(".lnk") Then
-                txtJoinMixed_OutputFile.Text = components(0)
+            Dim droppedFiles() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
+            If Not droppedFiles(0).ToLower.EndsWith(".lnk") Then
+                txtJoinMixed_OutputFile.Text = droppedFiles(0)
             Else
                 MessageBox.Show("Please drop the actual file(s) themselves and not their shortcuts." & Chr(13) & Chr(10) & "Any non-shortcuts have been added.", "Shortcut(s) Detected", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
@@ -432,7 +432,7 @@ Namespace Forms
 
             If dlgOpen.ShowDialog(Me) = DialogResult.OK Then
                 Dim files() As String = dlgOpen.FileNames
-                Dim count As Integer = files.Length - 1
+                Dim lastIndex As Integer = files.Length - 1
                 Dim i As Integer
 
                 Feedback.Status("Adding files...")
@@ -441,13 +441,11 @@ Namespace Forms
                 ' directory stands for the whole set.
                 Checksum.CurrentDirectory = IO.Path.GetDirectoryName(files(0))
 
-                For i = 0 To count
+                For i = 0 To lastIndex
                     Checksum.AddFile(files(i))
                 Next
 
-                ' count holds the last index, not the number of files, so one is added back for
-                ' the message.
-                Feedback.Status((count + 1).ToString & " file(s) added.")
+                Feedback.Status((lastIndex + 1).ToString & " file(s) added.")
             End If
 
             ' Multiselect is turned off again so that later single-file pickers using dlgOpen get
@@ -495,16 +493,16 @@ Namespace Forms
 
         Private Sub lvwChecksum_Files_DragDrop(ByVal sender As System.Object, ByVal e As DragEventArgs) Handles lvwChecksum_Files.DragDrop
             Dim shortcut As Boolean = False
-            Dim components() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
-            Dim component As String
+            Dim droppedFiles() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
+            Dim droppedFile As String
 
-            For i = 0 To components.Length - 1
-                component = components(i)
+            For i = 0 To droppedFiles.Length - 1
+                droppedFile = droppedFiles(i)
 
-                If Not component.ToLower.EndsWith(".lnk") Then
+                If Not droppedFile.ToLower.EndsWith(".lnk") Then
                     ' Dropped files go through Checksum.AddFile rather than straight into the list
                     ' view, the same route the Add button uses.
-                    Checksum.AddFile(component)
+                    Checksum.AddFile(droppedFile)
                 Else
                     shortcut = True
                 End If
@@ -524,10 +522,10 @@ Namespace Forms
         End Sub
 
         Private Sub txtChecksum_OutputFile_DragDrop(ByVal sender As System.Object, ByVal e As DragEventArgs) Handles txtChecksum_OutputFile.DragDrop
-            Dim components() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
+            Dim droppedFiles() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
 
-            If Not components(0).ToLower.EndsWith(".lnk") Then
-                txtChecksum_OutputFile.Text = components(0)
+            If Not droppedFiles(0).ToLower.EndsWith(".lnk") Then
+                txtChecksum_OutputFile.Text = droppedFiles(0)
                 UpdateChecksumFileState()
             Else
                 MessageBox.Show("Please drop the actual file(s) themselves and not their shortcuts." & Chr(13) & Chr(10) & "Any non-shortcuts have been added.", "Shortcut(s) Detected", MessageBoxButtons.OK, MessageBoxIcon.Information)

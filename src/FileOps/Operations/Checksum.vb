@@ -114,9 +114,9 @@ Namespace Operations
 
     Friend Shared Sub SelectVerifyRoutine()
       ' The extension is lower-cased, so matching ignores case; .lst files go to the MD5 routine.
-      Dim fileName As String = Path.GetExtension(Main.txtChecksum_OutputFile.Text).ToLower()
+      Dim extension As String = Path.GetExtension(Main.txtChecksum_OutputFile.Text).ToLower()
       'opts for the different verification routines
-      Select Case fileName
+      Select Case extension
         Case ".lst", ".md5"
           VerifyMD5()
 

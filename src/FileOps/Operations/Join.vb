@@ -129,7 +129,7 @@ Public Class Join
     ' Data(65536) holds 65537 bytes, so every read of up to CacheLimit (65536) fits.
     Dim Data(65536) As Byte
     Dim CacheLimit As Long = 32768 * 2
-    Dim BytesLeft As Long
+    Dim BytesCopied As Long
     Dim ToRead As Long
     Dim Done As Boolean = False
 
@@ -164,30 +164,30 @@ Public Class Join
         RaiseEvent JoiningProgress(InputFilepart, CurrentFilepartReadIndex + 1, FileParts.Count)
 
 
-        ' BytesLeft holds the bytes already copied from this part. A 150000-byte part is copied as
-        ' 65536, 65536 and 18928 bytes, and an empty part ends after one zero-length pass.
+        ' A 150000-byte part is copied as 65536, 65536 and 18928 bytes, and an empty part ends
+        ' after one zero-length pass.
         Do While Not Done
-          If InputFilepartLength - BytesLeft > CacheLimit Then
+          If InputFilepartLength - BytesCopied > CacheLimit Then
             ToRead = CacheLimit
           Else
-            ToRead = InputFilepartLength - BytesLeft
+            ToRead = InputFilepartLength - BytesCopied
           End If
 
           ' Read may return fewer bytes than asked for, and 0 only past the end of the part.
           ToRead = InputBinaryReadStream.Read(Data, 0, ToRead)
-          If ToRead = 0 AndAlso BytesLeft < InputFilepartLength Then Throw New IO.EndOfStreamException()
+          If ToRead = 0 AndAlso BytesCopied < InputFilepartLength Then Throw New IO.EndOfStreamException()
           OutputBinaryWriteStream.Write(Data, 0, ToRead)
 
-          BytesLeft += ToRead
+          BytesCopied += ToRead
 
-          If BytesLeft = InputFilepartLength Then
+          If BytesCopied = InputFilepartLength Then
             Done = True
           End If
         Loop
 
         ' Reset per part so the next part is read from its start.
         Done = False
-        BytesLeft = 0
+        BytesCopied = 0
         ToRead = 0
 
         If InputBinaryReadStream IsNot Nothing Then

@@ -12,30 +12,30 @@ Public Class Presets
   ''' character are skipped. A missing file throws before List is cleared.
   ''' </summary>
   Public Shared Sub Load()
-    Dim cValue As String
+    Dim line As String
 
     Dim inpStream As IO.TextReader = IO.File.OpenText(Common.Locations.File.SplitPresets)
     List.Clear()
 
     Dim sizeType As Collection.Enum_SizeType
-    Dim cMySplitItem As Collection
+    Dim preset As Collection
 
     While inpStream.Peek >= 0
-      cValue = inpStream.ReadLine
-      If cValue.Length > 1 AndAlso cValue.IndexOf(vbTab) > 0 Then
-        Dim cValues() As String = cValue.Split(Chr(9))
+      line = inpStream.ReadLine
+      If line.Length > 1 AndAlso line.IndexOf(vbTab) > 0 Then
+        Dim fields() As String = line.Split(Chr(9))
 
         ' An unknown or missing unit keeps the previous line's unit, or KiloBytes for the first
         ' line.
-        Select Case If(cValues.Length > 2, cValues(2), "").ToUpper()
+        Select Case If(fields.Length > 2, fields(2), "").ToUpper()
           Case "KB" : sizeType = Collection.Enum_SizeType.KiloBytes
           Case "MB" : sizeType = Collection.Enum_SizeType.MegaBytes
         End Select
 
         ' A line whose size is not a number is skipped.
-        If IsNumeric(cValues(1)) Then
-          cMySplitItem = New Collection(cValues(0), CLng(cValues(1)), sizeType)
-          List.Add(cMySplitItem)
+        If IsNumeric(fields(1)) Then
+          preset = New Collection(fields(0), CLng(fields(1)), sizeType)
+          List.Add(preset)
         End If
       End If
     End While

@@ -6,12 +6,12 @@ Public Class Checksum
     ''' </summary>
     Public Shared Sub Mode()
         If Common.Startup.DoingStartup Then Return
-        Dim Toggle As Boolean = Not Common.Forms.Main.radChecksum_ModeVerify.Checked
-        Common.Forms.Main.grpChecksum_ChecksumsToCreate.Enabled = Toggle
-        Common.Forms.Main.cmdChecksum_FilesAdd.Enabled = Toggle
-        Common.Forms.Main.cmdChecksum_FilesRemoveSelected.Enabled = Toggle
-        Common.Forms.Main.cmdChecksum_FilesClearAll.Enabled = Toggle
-        If Toggle = False Then
+        Dim CreateMode As Boolean = Not Common.Forms.Main.radChecksum_ModeVerify.Checked
+        Common.Forms.Main.grpChecksum_ChecksumsToCreate.Enabled = CreateMode
+        Common.Forms.Main.cmdChecksum_FilesAdd.Enabled = CreateMode
+        Common.Forms.Main.cmdChecksum_FilesRemoveSelected.Enabled = CreateMode
+        Common.Forms.Main.cmdChecksum_FilesClearAll.Enabled = CreateMode
+        If CreateMode = False Then
             Common.Forms.Main.labChecksum_OutputFile.Text = "Input File"
         Else
             Common.Forms.Main.labChecksum_OutputFile.Text = "Output File"
