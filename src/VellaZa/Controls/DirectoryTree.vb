@@ -120,7 +120,7 @@ Partial Public Class DirectoryTree
 
         Dim f As String
         Dim sDirectoryNames() As String
-        Dim lstFolders As New ArrayList
+        Dim lstEntries As New ArrayList
 
         Dim tmpFolders() As String
 
@@ -131,8 +131,6 @@ Partial Public Class DirectoryTree
 
         Dim bSkipFolder As Boolean
         Dim nodNode As TreeNode
-
-        Dim lstFiles As New ArrayList
 
         RaiseEvent BeforeDirectoryListed(Me, sPath)
 
@@ -175,18 +173,18 @@ Partial Public Class DirectoryTree
             Next
 
             If bSkipFolder = False Then
-                lstFolders.Add(sDirectoryName)
+                lstEntries.Add(sDirectoryName)
             End If
 
         Next
 
-        For Each sDirectoryName In sFiles
-            Dim folder As String = System.IO.Path.GetFileName(sDirectoryName).ToLower
+        For Each sFile As String In sFiles
+            Dim fileName As String = System.IO.Path.GetFileName(sFile).ToLower
 
             bSkipFolder = False
 
             For Each sFilter As String In _fileFilter
-                If folder = sFilter.ToLower Then
+                If fileName = sFilter.ToLower Then
                     bSkipFolder = True
                 End If
             Next
@@ -194,14 +192,8 @@ Partial Public Class DirectoryTree
             If bSkipFolder = False Then
                 ' Files are added after the folders, so folders are shown first and each group is
                 ' in sorted order.
-                lstFolders.Add(sDirectoryName)
+                lstEntries.Add(sFile)
             End If
-
-        Next
-
-        For Each f In lstFolders
-
-            lstFiles.Add(f)
 
         Next
 
@@ -218,7 +210,7 @@ Partial Public Class DirectoryTree
             Me.BeginUpdate()
         End If
 
-        For Each f In lstFiles
+        For Each f In lstEntries
 
             sDirectoryName = f
 
@@ -302,13 +294,13 @@ Partial Public Class DirectoryTree
     End Sub
 
     Private Sub DirectoryTree_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.DoubleClick
-        Dim afiles As IO.FileInfo
+        Dim fileInfo As IO.FileInfo
         Dim fa As New FileArguments
 
         If SelectedNode IsNot Nothing Then
             If SelectedNode.Tag Is Nothing Then Exit Sub
             If IO.File.Exists(System.IO.Path.Combine(CStr(SelectedNode.Tag), SelectedNode.Text)) = True Then
-                afiles = New IO.FileInfo(IO.Path.Combine(CStr(SelectedNode.Tag), SelectedNode.Text))
+                fileInfo = New IO.FileInfo(IO.Path.Combine(CStr(SelectedNode.Tag), SelectedNode.Text))
                 fa.DirectoryName = CStr(SelectedNode.Tag)
                 fa.FileName = SelectedNode.Text
                 fa.FileNameWithFullPath = IO.Path.Combine(CStr(SelectedNode.Tag), SelectedNode.Text)
@@ -320,11 +312,10 @@ Partial Public Class DirectoryTree
                 If fa.FileExtension.Length > 0 Then
                     fa.FileExtensionWithoutDot = fa.FileExtension.Substring(1)
                 End If
-                fa.FileSize = afiles.Length
-                fa.CreationTime = afiles.CreationTime
-                fa.LastAccessTime = afiles.LastAccessTime
-                fa.LastWriteTime = afiles.LastWriteTime
-                afiles = Nothing
+                fa.FileSize = fileInfo.Length
+                fa.CreationTime = fileInfo.CreationTime
+                fa.LastAccessTime = fileInfo.LastAccessTime
+                fa.LastWriteTime = fileInfo.LastWriteTime
 
                 RaiseEvent FileDoubleClicked(fa)
 
@@ -333,7 +324,7 @@ Partial Public Class DirectoryTree
 
     End Sub
     Private Sub DirectoryTree_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles MyBase.AfterSelect
-        Dim afiles As IO.FileInfo
+        Dim fileInfo As IO.FileInfo
         Dim fa As FileArguments
         Dim da As DirectoryArguments
         ' Nodes without a Tag, such as the error message node, raise no click events.
@@ -343,7 +334,7 @@ Partial Public Class DirectoryTree
         ' directory.
         If IO.File.Exists(IO.Path.Combine(CStr(SelectedNode.Tag), SelectedNode.Text)) = True Then
             fa = New FileArguments
-            afiles = New IO.FileInfo(IO.Path.Combine(CStr(SelectedNode.Tag), SelectedNode.Text))
+            fileInfo = New IO.FileInfo(IO.Path.Combine(CStr(SelectedNode.Tag), SelectedNode.Text))
             fa.DirectoryName = CStr(SelectedNode.Tag)
             fa.FileName = SelectedNode.Text
             fa.FileNameWithFullPath = IO.Path.Combine(CStr(SelectedNode.Tag), SelectedNode.Text)
@@ -353,11 +344,10 @@ Partial Public Class DirectoryTree
             If fa.FileExtension.Length > 0 Then
                 fa.FileExtensionWithoutDot = fa.FileExtension.Substring(1)
             End If
-            fa.FileSize = afiles.Length
-            fa.CreationTime = afiles.CreationTime
-            fa.LastAccessTime = afiles.LastAccessTime
-            fa.LastWriteTime = afiles.LastWriteTime
-            afiles = Nothing
+            fa.FileSize = fileInfo.Length
+            fa.CreationTime = fileInfo.CreationTime
+            fa.LastAccessTime = fileInfo.LastAccessTime
+            fa.LastWriteTime = fileInfo.LastWriteTime
             RaiseEvent FileSingleClicked(fa)
         Else
             da.DirectoryName = e.Node.Text
