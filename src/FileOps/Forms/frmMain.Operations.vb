@@ -233,11 +233,9 @@ Partial Public Class frmMain
             ' FileInfo.Exists is False for a directory, so a folder path is rejected as well.
             File = New System.IO.FileInfo(txtSplit_File.Text)
             If Not File.Exists Then
-                File = Nothing
                 MessageBox.Show("The selected file to be split doesn't exist.", "File Doesn't Exist", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Return False
             End If
-            File = Nothing
         End If
         If txtSplit_OutputPath.Text.Length = 0 Then
             MessageBox.Show("You need to specify an output path for the split files.", "No Output Path Specified", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -259,11 +257,9 @@ Partial Public Class frmMain
             ' FileInfo.Exists is False for a directory, so a folder path is rejected as well.
             File = New System.IO.FileInfo(txtJoin_FirstFile.Text)
             If Not File.Exists Then
-                File = Nothing
                 MessageBox.Show("The selected file to be joined doesn't exist.", "File Doesn't Exist", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Return False
             End If
-            File = Nothing
         End If
         If txtJoin_OutputPath.Text.Length = 0 Then
             MessageBox.Show("You need to specify an output path for the joined files.", "No Output Path Specified", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

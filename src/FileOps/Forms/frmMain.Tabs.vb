@@ -109,7 +109,7 @@ Namespace Forms
                         ' The backslash is integer division, so the size is rounded down to whole
                         ' megabytes. For example, 5,500,000,000 bytes \ 1024 \ 1024 = 5245, shown
                         ' as "5,245MB". Parts totalling under 1 MB show as "0MB".
-                        FileOps.Logging.Join.Add("Total filesize of all the parts is " & Format(Me.Join.GetFilePartsSize \ 1024 \ 1024, "###,###,###,##0").ToString & "MB.")
+                        FileOps.Logging.Join.Add("Total filesize of all the parts is " & Format(Me.Join.GetFilePartsSize \ 1024 \ 1024, "###,###,###,##0") & "MB.")
                         ' As with verification, the join is left to the timer so that Load can
                         ' finish first.
                         tmrCmdLineAutoJoinFiles.Enabled = True
@@ -134,7 +134,7 @@ Namespace Forms
                 Me.Join.InputFile = txtJoin_FirstFile.Text
                 Me.Join.OutputFile = IO.Path.Combine(IO.Path.GetDirectoryName(txtJoin_FirstFile.Text), IO.Path.GetFileNameWithoutExtension(txtJoin_FirstFile.Text))
                 FileOps.Logging.Join.Add(IO.Path.GetFileNameWithoutExtension(txtJoin_FirstFile.Text) & " has " & Me.Join.GetFileParts.ToString & " file parts for joining.")
-                FileOps.Logging.Join.Add("Total filesize of all the parts is " & Format(Me.Join.GetFilePartsSize \ 1024 \ 1024, "###,###,###,##0").ToString & "MB.")
+                FileOps.Logging.Join.Add("Total filesize of all the parts is " & Format(Me.Join.GetFilePartsSize \ 1024 \ 1024, "###,###,###,##0") & "MB.")
             End If
         End Sub
 
@@ -168,7 +168,7 @@ Namespace Forms
                 Me.Join.InputFile = txtJoin_FirstFile.Text
                 Me.Join.OutputFile = IO.Path.Combine(IO.Path.GetDirectoryName(txtJoin_FirstFile.Text), IO.Path.GetFileNameWithoutExtension(txtJoin_FirstFile.Text))
                 FileOps.Logging.Join.Add(IO.Path.GetFileNameWithoutExtension(txtJoin_FirstFile.Text) & " has " & Me.Join.GetFileParts.ToString & " file parts for joining.")
-                FileOps.Logging.Join.Add("Total filesize of all the parts is " & Format(Me.Join.GetFilePartsSize \ 1024 \ 1024, "###,###,###,##0").ToString & "MB.")
+                FileOps.Logging.Join.Add("Total filesize of all the parts is " & Format(Me.Join.GetFilePartsSize \ 1024 \ 1024, "###,###,###,##0") & "MB.")
             Else
                 MessageBox.Show("Please drop the actual file(s) themselves and not their shortcuts." & Chr(13) & Chr(10) & "Any non-shortcuts have been added.", "Shortcut(s) Detected", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
@@ -369,8 +369,7 @@ Namespace Forms
         End Sub
 
         Private Sub cboSplit_Presets_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As EventArgs) Handles cboSplit_Presets.SelectedIndexChanged
-            Dim preset As FileOps.Split.Collection = New FileOps.Split.Collection
-            preset = CType(cboSplit_Presets.SelectedItem, FileOps.Split.Collection)
+            Dim preset As FileOps.Split.Collection = CType(cboSplit_Presets.SelectedItem, FileOps.Split.Collection)
             ' The text box and Split.SplitSize are both set from the same preset so they stay in
             ' step. SelectedItem must be a FileOps.Split.Collection.
             txtSplit_SplitSize.Text = preset.Size

@@ -13,7 +13,7 @@ Public Class Join
     ''' </summary>
     Public Shared Sub Add(ByVal Text As String)
         Dim newItem As New System.Windows.Forms.ListViewItem()
-        newItem.Text = CStr(Date.Now.ToLongTimeString)
+        newItem.Text = Date.Now.ToLongTimeString
         newItem.SubItems.Add(Text)
         Common.Forms.Main.lvwJoinLog.Items.Add(newItem)
         newItem.EnsureVisible()
@@ -31,7 +31,7 @@ Public Class JoinMixed
 
     Public Shared Sub Add(ByVal Text As String)
         Dim newItem As New System.Windows.Forms.ListViewItem()
-        newItem.Text = CStr(Date.Now.ToLongTimeString)
+        newItem.Text = Date.Now.ToLongTimeString
         newItem.SubItems.Add(Text)
         Common.Forms.Main.lvwJoinMixedLog.Items.Add(newItem)
         newItem.EnsureVisible()

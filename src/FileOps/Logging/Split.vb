@@ -9,7 +9,7 @@ Public Class Split
     ''' </summary>
     Public Shared Sub Add(ByVal Text As String)
         Dim newItem As New System.Windows.Forms.ListViewItem()
-        newItem.Text = CStr(Date.Now.ToLongTimeString)
+        newItem.Text = Date.Now.ToLongTimeString
         newItem.SubItems.Add(Text)
         Common.Forms.Main.lvwSplitLog.Items.Add(newItem)
         newItem.EnsureVisible()

@@ -93,7 +93,6 @@ Namespace Operations
       Next
       outputHash.Flush()
       outputHash.Close()
-      outputHash = Nothing
     End Sub 'Create
 
     ''' <summary>
@@ -222,8 +221,6 @@ Namespace Operations
       Dim inputHash As TextReader = System.IO.File.OpenText(checksum_File)
       Dim inputLine As String
       Dim hashSplit() As String
-      Dim fileName As String = ""
-      Dim crcValue As String = ""
       Dim hash As HashFile
       Dim lvItem As ListViewItem
 
@@ -274,7 +271,6 @@ Namespace Operations
       Dim inputLine As String
       Dim hashSplit() As String
       Dim fileName As String = ""
-      Dim md5Value As String = ""
       Dim hash As HashFile
       Dim lvItem As ListViewItem
       Dim fileNameStart As Integer
@@ -398,7 +394,6 @@ Namespace Operations
           Main.lvwChecksum_Files.Items(i).ForeColor = Color.DarkMagenta
         End If 'file should be there or not
 
-        hashFileInfo = Nothing
         ' result is built with &=, so it must be cleared before the next item.
         result = ""
         Application.DoEvents()
@@ -457,7 +452,6 @@ Namespace Operations
         ' Totals are refreshed after every file to show running counts while checking.
         Feedback.Status("Good Files: " & good.ToString & "     Bad Files: " & bad.ToString & "     Missing Files: " & missing.ToString)
 
-        hashFileInfo = Nothing
         result = ""
       Next
     End Sub 'Verify SFV
@@ -507,7 +501,6 @@ Namespace Operations
         Application.DoEvents()
         Feedback.Status("Good Files: " & good.ToString & "     Bad Files: " & bad.ToString & "     Missing Files: " & missing.ToString)
 
-        hashFileInfo = Nothing
         result = ""
       Next
     End Sub 'Verify MD5

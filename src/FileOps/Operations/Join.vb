@@ -51,7 +51,6 @@ Public Class Join
     End If
 
     Dim CurrentFilename As String = InputFile
-    Dim CurrentFileInfo As IO.FileInfo
 
     Dim CurrentFilePart As String = ""
     Dim FilePartExists As Boolean
@@ -73,7 +72,6 @@ Public Class Join
       Else
         FileParts.Add(CurrentFilePart)
         CurrentFilePartCount += 1
-        CurrentFileInfo = Nothing
       End If
     Loop
 
@@ -89,8 +87,6 @@ Public Class Join
       FilepartInfo = New IO.FileInfo(CurrentFilepart)
 
       TotalSize += FilepartInfo.Length
-
-      FilepartInfo = Nothing
     Next
 
     Return TotalSize
@@ -123,9 +119,7 @@ Public Class Join
     Dim InputBinaryReadStream As IO.BinaryReader = Nothing
     Dim InputFilepartLength As Long
 
-    Dim CurrentFilepartNo As Integer = 0
     Dim CurrentFilepartReadIndex As Integer = 0
-    Dim CurrentByteCount As Integer = 0
     ' Data(65536) holds 65537 bytes, so every read of up to CacheLimit (65536) fits.
     Dim Data(65536) As Byte
     Dim CacheLimit As Long = 32768 * 2
@@ -143,7 +137,6 @@ Public Class Join
       For Each CurrentFilepart As String In FileParts
         Dim CurrentFilepartInfo As System.IO.FileInfo = New System.IO.FileInfo(CurrentFilepart)
         TotalSize += CurrentFilepartInfo.Length
-        CurrentFilepartInfo = Nothing
       Next
 
       RaiseEvent PreallocatingDiskSpace(TotalSize)
@@ -218,13 +211,6 @@ Public Class Join
     End If
     If OutputFilestream IsNot Nothing Then
       OutputFilestream.Close()
-    End If
-
-    If InputBinaryReadStream IsNot Nothing Then
-      InputBinaryReadStream = Nothing
-    End If
-    If OutputBinaryWriteStream IsNot Nothing Then
-      OutputBinaryWriteStream = Nothing
     End If
 
     ' Parts are deleted only after every part has been copied and the output has been closed.

@@ -84,7 +84,7 @@ Public Class SpaceFill
 
 
   Private Shared Sub GetFiles()
-    Dim Dirfiles As List(Of String) = New List(Of String)
+    Dim Dirfiles As List(Of String)
     Files.Clear()
 
     For Each Directory As String In Sources

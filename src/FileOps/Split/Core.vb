@@ -35,7 +35,6 @@ Public Class Core
     Set(ByVal value As String)
       Dim inpFileInfo As New System.IO.FileInfo(value)
       Me.InputFilesize = inpFileInfo.Length
-      inpFileInfo = Nothing
 
       Me._InputFilename = value
     End Set
@@ -66,7 +65,7 @@ Public Class Core
     Dim CurrentFilePartNo As Integer
     Dim CurrentFilePartName As String
     Dim CompletedBytes, BytesLeft, ToRead As Long
-    Dim CacheLimit As Long = ((64) * 1024)
+    Dim CacheLimit As Long = 64 * 1024
     ' Holds CacheLimit bytes; each part is copied in blocks of at most that size.
     Dim Data() As Byte = New Byte(CacheLimit - 1) {}
     Dim Completed As Boolean = False
@@ -139,8 +138,6 @@ Public Class Core
     ' Rounded up, as Perform writes the remainder as a last part. A 2500 KB file in 1024 KB
     ' parts gives 3.
     Dim inpFileLength As Long = infFile.Length
-    Dim res As Integer = 0
-    infFile = Nothing
 
     TotalSplitParts = Math.Ceiling(inpFileLength / (Me.SplitSize * 1024))
   End Sub
