@@ -40,15 +40,11 @@ Public Class FileListview
         Dim strFolders As String() = New String() {}
         Dim strFiles As String() = New String() {}
 
-        Dim strOldDrive As String
-        Dim strNewDrive As String
-
         Dim strFolder As String
         Dim strTrim As String = ""
         ' A missing, unreadable or malformed path leaves the array empty, so the list is cleared
         ' and shows nothing instead of throwing.
         Try
-            strOldDrive = System.IO.Path.GetPathRoot(_Path)
             strFolders = Directory.GetDirectories(_Path)
         Catch e As Exception
         End Try

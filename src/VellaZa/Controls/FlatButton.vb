@@ -161,8 +161,6 @@ Public Class FlatButton
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         MyBase.OnPaint(e)
 
-        Dim pathRec As New System.Drawing.RectangleF(0, 0, Width, Height)
-     
         ' Each paint brings a new Graphics, so the quality settings are applied again every time.
         e.Graphics.TextRenderingHint = _TextQuality
         e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality

@@ -74,11 +74,8 @@ Public Class GraphicButton
 
         Dim ImageX As Integer = 0
         Dim ImageY As Integer = 0
-        Dim r As Rectangle
 
         If _currentImage IsNot Nothing Then
-
-            r = New Rectangle(0, 0, e.ClipRectangle.Width - 1, e.ClipRectangle.Height - 1)
 
             'Set up the position of the image depending on the control size
             'This should be done every time Onpaint is called to ensure

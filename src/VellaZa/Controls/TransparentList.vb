@@ -76,7 +76,7 @@ Public Class TransparentList
 #Region "PAINT"
 
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
-        Dim Item As New TransparentListItem
+        Dim Item As TransparentListItem
 
 
         'backcolor rectangle
@@ -191,12 +191,9 @@ Public Class TransparentList
     Private _SelectedText As String
     Public Property SelectedText() As String
         Get
-            Dim temp As New TransparentListItem
-
             ' Needs at least one item. On an empty list the index lookup throws
             ' ArgumentOutOfRangeException. The stored _SelectedText is never read here.
-            temp = CType(_itemsList.Item(_currentY), TransparentListItem)
-            Return temp.Text
+            Return CType(_itemsList.Item(_currentY), TransparentListItem).Text
         End Get
         Set(ByVal value As String)
 

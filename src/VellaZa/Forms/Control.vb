@@ -14,8 +14,7 @@ Public Class Control
     ''' click at (10,5) gives (-10,-5).
     ''' </summary>
     Public Shared Function FormInitialiseMouseDown(ByVal e As System.Windows.Forms.MouseEventArgs) As Point
-        Dim p As New Point(0 - e.X, 0 - e.Y)
-        Return p
+        Return New Point(-e.X, -e.Y)
     End Function
 
     ''' <summary>
@@ -53,7 +52,7 @@ Public Class Control
             ' The form's top-left is the cursor minus the click offset minus the control's
             ' Left/Top within its parent, so the grabbed point stays under the cursor. Cursor
             ' (500,300), offset (-10,-5), control at (20,40) gives (470,255).
-            MousePosition.Offset(DragMouseOffset.X - CInt(FormX), DragMouseOffset.Y - CInt(FormY)) 'Offset the position from the current control that fired the MouseMove event
+            MousePosition.Offset(DragMouseOffset.X - FormX, DragMouseOffset.Y - FormY) 'Offset the position from the current control that fired the MouseMove event
             CurForm.Location = MousePosition
         End If
     End Sub
@@ -78,7 +77,7 @@ Public Class Control
 
             ' Height becomes cursor Y minus form Top plus 4 plus the offset's Y. Cursor Y 600, Top
             ' 200, offset Y 0 gives 404.
-            MousePosition.Offset(SizeMouseOffset.X, SizeMouseOffset.Y - CInt(CurForm.Top - 4)) 'Offset the position from the current control that fired the MouseMove event
+            MousePosition.Offset(SizeMouseOffset.X, SizeMouseOffset.Y - (CurForm.Top - 4)) 'Offset the position from the current control that fired the MouseMove event
             CurForm.Height = MousePosition.Y
         End If
     End Sub
@@ -103,7 +102,7 @@ Public Class Control
 
             ' Width becomes cursor X minus form Left plus 4 plus the offset's X. Cursor X 900,
             ' Left 300, offset X 0 gives 604.
-            MousePosition.Offset(SizeMouseOffset.X - CInt(CurForm.Left - 4), SizeMouseOffset.Y) 'Offset the position from the current control that fired the MouseMove event
+            MousePosition.Offset(SizeMouseOffset.X - (CurForm.Left - 4), SizeMouseOffset.Y) 'Offset the position from the current control that fired the MouseMove event
             CurForm.Width = MousePosition.X
         End If
     End Sub
