@@ -170,7 +170,7 @@ Namespace Forms
                 FileOps.Logging.Join.Add(IO.Path.GetFileNameWithoutExtension(txtJoin_FirstFile.Text) & " has " & Me.Join.GetFileParts.ToString & " file parts for joining.")
                 FileOps.Logging.Join.Add("Total filesize of all the parts is " & Format(Me.Join.GetFilePartsSize \ 1024 \ 1024, "###,###,###,##0") & "MB.")
             Else
-                MessageBox.Show("Please drop the actual file(s) themselves and not their shortcuts." & Chr(13) & Chr(10) & "Any non-shortcuts have been added.", "Shortcut(s) Detected", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show("Please drop the actual file(s) themselves and not their shortcuts." & ControlChars.NewLine & "Any non-shortcuts have been added.", "Shortcut(s) Detected", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         End Sub
 
@@ -239,7 +239,7 @@ Namespace Forms
             ' An output name is suggested from the first dropped path only when no shortcuts were
             ' dropped.
             If shortcut Then
-                MessageBox.Show("Please drop the actual file(s) themselves and not their shortcuts." & Chr(13) & Chr(10) & "Any non-shortcuts have been added.", "Shortcut(s) Detected", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show("Please drop the actual file(s) themselves and not their shortcuts." & ControlChars.NewLine & "Any non-shortcuts have been added.", "Shortcut(s) Detected", MessageBoxButtons.OK, MessageBoxIcon.Information)
             ElseIf droppedFiles.Length > 0 Then
                 CreateJoinMixedOutputFilename(droppedFiles(0))
             End If
@@ -267,7 +267,7 @@ Namespace Forms
             If Not droppedFiles(0).ToLower.EndsWith(".lnk") Then
                 txtJoinMixed_OutputFile.Text = droppedFiles(0)
             Else
-                MessageBox.Show("Please drop the actual file(s) themselves and not their shortcuts." & Chr(13) & Chr(10) & "Any non-shortcuts have been added.", "Shortcut(s) Detected", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show("Please drop the actual file(s) themselves and not their shortcuts." & ControlChars.NewLine & "Any non-shortcuts have been added.", "Shortcut(s) Detected", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         End Sub
 
@@ -361,7 +361,7 @@ Namespace Forms
                 ' Free space is checked on the root of the chosen folder's drive, against the size
                 ' of the file being split. The folder is kept even when the check fails.
                 If Not Drive.EnoughSpaceOnDriveForFileInBytes(IO.Path.GetPathRoot(dlgFolder.SelectedPath), txtSplit_File.Text) Then
-                    MessageBox.Show("There is not enough free space on the selected" & Chr(13) & Chr(10) & _
+                    MessageBox.Show("There is not enough free space on the selected" & ControlChars.NewLine & _
                                     "drive for it to contain the split file parts.", _
                                     "Please Select Another Drive", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
@@ -508,7 +508,7 @@ Namespace Forms
             Next
 
             If shortcut Then
-                MessageBox.Show("Please drop the actual file(s) themselves and not their shortcuts." & Chr(13) & Chr(10) & "Any non-shortcuts have been added.", "Shortcut(s) Detected", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show("Please drop the actual file(s) themselves and not their shortcuts." & ControlChars.NewLine & "Any non-shortcuts have been added.", "Shortcut(s) Detected", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         End Sub
 
@@ -527,7 +527,7 @@ Namespace Forms
                 txtChecksum_OutputFile.Text = droppedFiles(0)
                 UpdateChecksumFileState()
             Else
-                MessageBox.Show("Please drop the actual file(s) themselves and not their shortcuts." & Chr(13) & Chr(10) & "Any non-shortcuts have been added.", "Shortcut(s) Detected", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show("Please drop the actual file(s) themselves and not their shortcuts." & ControlChars.NewLine & "Any non-shortcuts have been added.", "Shortcut(s) Detected", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         End Sub
 
@@ -564,9 +564,9 @@ Namespace Forms
             If status_file_checksum AndAlso status_file_join Then
                 MessageBox.Show("Checksum and .001 part files will now be processed with FileOps.", "Shell Integration", MessageBoxButtons.OK, MessageBoxIcon.Information)
             ElseIf status_file_checksum Then
-                MessageBox.Show("Checksum files will now be processed with FileOps." & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "There was an error while trying to register FileOps for .001 part file shell integration.", "Shell Integration", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show("Checksum files will now be processed with FileOps." & ControlChars.NewLine & ControlChars.NewLine & "There was an error while trying to register FileOps for .001 part file shell integration.", "Shell Integration", MessageBoxButtons.OK, MessageBoxIcon.Information)
             ElseIf status_file_join Then
-                MessageBox.Show(".001 part files will now be processed with FileOps." & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "There was an error while trying to register FileOps for checksum shell integration.", "Shell Integration", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show(".001 part files will now be processed with FileOps." & ControlChars.NewLine & ControlChars.NewLine & "There was an error while trying to register FileOps for checksum shell integration.", "Shell Integration", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 MessageBox.Show("There was an error while trying to register FileOps for checksum and .001 part file shell integration.", "Shell Integration", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If

@@ -126,7 +126,7 @@ Namespace Operations
           Verify()
 
         Case Else
-          MessageBox.Show("Unknown checksum format specified." & ChrW(13) & ChrW(10) &
+          MessageBox.Show("Unknown checksum format specified." & ControlChars.NewLine &
            "Support extensions: .lst, .md5, .sfv, .foc", "SelectVerifyRoutine()", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
       End Select

@@ -122,7 +122,7 @@ Public Class Join
     Dim CurrentFilepartReadIndex As Integer = 0
     ' Data(65536) holds 65537 bytes, so every read of up to CacheLimit (65536) fits.
     Dim Data(65536) As Byte
-    Dim CacheLimit As Long = 32768 * 2
+    Dim CacheLimit As Long = 64 * 1024
     Dim BytesCopied As Long
     Dim ToRead As Long
     Dim Done As Boolean = False

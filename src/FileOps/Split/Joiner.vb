@@ -35,7 +35,7 @@ Public Class Joiner
     FS.WriteLine("Echo.")
     FS.WriteLine("Echo JOINING FILES")
     FS.WriteLine("Echo =============")
-    FS.WriteLine(copyStatement & "" & Chr(34) & SplitFilename & ".*" & Chr(34) & " " & Chr(34) & SplitFilename & Chr(34))
+    FS.WriteLine(copyStatement & ControlChars.Quote & SplitFilename & ".*" & ControlChars.Quote & " " & ControlChars.Quote & SplitFilename & ControlChars.Quote)
     FS.WriteLine("Echo =============")
     FS.WriteLine("Echo JOINED FILES!")
     FS.WriteLine("Echo.")

@@ -23,7 +23,7 @@ Public Class Presets
     While inpStream.Peek >= 0
       line = inpStream.ReadLine
       If line.Length > 1 AndAlso line.IndexOf(vbTab) > 0 Then
-        Dim fields() As String = line.Split(Chr(9))
+        Dim fields() As String = line.Split(ControlChars.Tab)
 
         ' An unknown or missing unit keeps the previous line's unit, or KiloBytes for the first
         ' line.
