@@ -29,7 +29,7 @@ Partial Class frmMain
     Friend WithEvents picStatus As System.Windows.Forms.PictureBox
     Friend WithEvents labStatus As System.Windows.Forms.Label
     Friend WithEvents chkSplit_CreateBatchFile As System.Windows.Forms.CheckBox
-    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents labSettings_Notice As System.Windows.Forms.Label
     Friend WithEvents picSettings As System.Windows.Forms.PictureBox
     Friend WithEvents pagSplit As XPTabControl.TabPageXP
     Friend WithEvents pagJoinMixed As XPTabControl.TabPageXP
@@ -39,15 +39,15 @@ Partial Class frmMain
     Friend WithEvents cmdJoinMixed_SourceFiles_Remove As System.Windows.Forms.Button
     Friend WithEvents cmdJoinMixed_SourceFiles_Clear As System.Windows.Forms.Button
     Friend WithEvents txtJoin_OutputPath As System.Windows.Forms.TextBox
-    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents grpSettings_ShellIntegration As System.Windows.Forms.GroupBox
     Friend WithEvents cmdSettings_IntegrateWithShell As System.Windows.Forms.Button
     Friend WithEvents cmdSettings_DisintegrateWithShell As System.Windows.Forms.Button
     Friend WithEvents txtJoinMixed_OutputFile As System.Windows.Forms.TextBox
     Friend WithEvents sepJoinMixed As VellaZa.Suite.Controls.Seperator
     Friend WithEvents labJoinMixed_OutputFile As System.Windows.Forms.Label
     Friend WithEvents lvwJoinMixedLog As System.Windows.Forms.ListView
-    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
-    Friend WithEvents ColumnHeader4 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colJoinMixedTime As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colJoinMixedEvent As System.Windows.Forms.ColumnHeader
     Friend WithEvents cmdJoinMixed_OutputFileSelect As VellaZa.Controls.GraphicButton
     Friend WithEvents cmdJoinedMixed_MoveDown As System.Windows.Forms.Button
     Friend WithEvents cmdJoinedMixed_MoveUp As System.Windows.Forms.Button
@@ -56,7 +56,7 @@ Partial Class frmMain
     Friend WithEvents chkSettings_Join_DeleteParts As System.Windows.Forms.CheckBox
     Friend WithEvents lnkAbout_CheckForUpdate As System.Windows.Forms.LinkLabel
     Friend WithEvents tmrCmdLineAutoJoinFiles As System.Windows.Forms.Timer
-    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents labAbout_Description As System.Windows.Forms.Label
     Friend WithEvents tmrCmdLineAutoVerifyChecksums As System.Windows.Forms.Timer
 
 End Class

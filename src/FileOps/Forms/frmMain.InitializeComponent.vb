@@ -30,8 +30,8 @@ Partial Public Class frmMain
         Me.sepJoinMixed = New VellaZa.Suite.Controls.Seperator
         Me.labJoinMixed_OutputFile = New System.Windows.Forms.Label
         Me.lvwJoinMixedLog = New System.Windows.Forms.ListView
-        Me.ColumnHeader3 = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
-        Me.ColumnHeader4 = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
+        Me.colJoinMixedTime = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
+        Me.colJoinMixedEvent = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
         Me.txtJoinMixed_OutputFile = New System.Windows.Forms.TextBox
         Me.cmdJoinMixed_SourceFiles_Clear = New System.Windows.Forms.Button
         Me.cmdJoinMixed_SourceFiles_Remove = New System.Windows.Forms.Button
@@ -44,8 +44,8 @@ Partial Public Class frmMain
         Me.labSplit_OutputPath = New System.Windows.Forms.Label
         Me.cmdSplit_OutputPath = New VellaZa.Controls.GraphicButton
         Me.lvwSplitLog = New System.Windows.Forms.ListView
-        Me.ColumnHeader1 = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
-        Me.ColumnHeader2 = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
+        Me.colSplitTime = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
+        Me.colSplitEvent = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
         Me.labSplit_Presets = New System.Windows.Forms.Label
         Me.cboSplit_Presets = New System.Windows.Forms.ComboBox
         Me.radSplit_SizeTypeMB = New System.Windows.Forms.RadioButton
@@ -75,13 +75,13 @@ Partial Public Class frmMain
         Me.colChecksum_Status = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
         Me.pagSettings = New XPTabControl.TabPageXP
         Me.chkSettings_Join_DeleteParts = New System.Windows.Forms.CheckBox
-        Me.GroupBox1 = New System.Windows.Forms.GroupBox
+        Me.grpSettings_ShellIntegration = New System.Windows.Forms.GroupBox
         Me.cmdSettings_DisintegrateWithShell = New System.Windows.Forms.Button
         Me.cmdSettings_IntegrateWithShell = New System.Windows.Forms.Button
-        Me.Label2 = New System.Windows.Forms.Label
+        Me.labSettings_Notice = New System.Windows.Forms.Label
         Me.picSettings = New System.Windows.Forms.PictureBox
         Me.pagAbout = New XPTabControl.TabPageXP
-        Me.Label1 = New System.Windows.Forms.Label
+        Me.labAbout_Description = New System.Windows.Forms.Label
         Me.lnkAbout_CheckForUpdate = New System.Windows.Forms.LinkLabel
         Me.labAbout_Date = New System.Windows.Forms.Label
         Me.lnkAbout_Website = New System.Windows.Forms.LinkLabel
@@ -111,7 +111,7 @@ Partial Public Class frmMain
         Me.grpChecksum_ChecksumsToCreate.SuspendLayout()
         Me.grpChecksum_Mode.SuspendLayout()
         Me.pagSettings.SuspendLayout()
-        Me.GroupBox1.SuspendLayout()
+        Me.grpSettings_ShellIntegration.SuspendLayout()
         CType(Me.picSettings, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.pagAbout.SuspendLayout()
         CType(Me.picAbout_Logo, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -392,7 +392,7 @@ Partial Public Class frmMain
         Me.lvwJoinMixedLog.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.lvwJoinMixedLog.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader3, Me.ColumnHeader4})
+        Me.lvwJoinMixedLog.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.colJoinMixedTime, Me.colJoinMixedEvent})
         Me.lvwJoinMixedLog.FullRowSelect = True
         Me.lvwJoinMixedLog.HeaderStyle = System.Windows.Forms.ColumnHeaderStyle.Nonclickable
         Me.lvwJoinMixedLog.Location = New System.Drawing.Point(2, 180)
@@ -403,15 +403,15 @@ Partial Public Class frmMain
         Me.lvwJoinMixedLog.UseCompatibleStateImageBehavior = False
         Me.lvwJoinMixedLog.View = System.Windows.Forms.View.Details
         '
-        'ColumnHeader3
+        'colJoinMixedTime
         '
-        Me.ColumnHeader3.Text = "Time"
-        Me.ColumnHeader3.Width = 67
+        Me.colJoinMixedTime.Text = "Time"
+        Me.colJoinMixedTime.Width = 67
         '
-        'ColumnHeader4
+        'colJoinMixedEvent
         '
-        Me.ColumnHeader4.Text = "Event"
-        Me.ColumnHeader4.Width = 470
+        Me.colJoinMixedEvent.Text = "Event"
+        Me.colJoinMixedEvent.Width = 470
         '
         'txtJoinMixed_OutputFile
         '
@@ -554,7 +554,7 @@ Partial Public Class frmMain
         Me.lvwSplitLog.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.lvwSplitLog.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1, Me.ColumnHeader2})
+        Me.lvwSplitLog.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.colSplitTime, Me.colSplitEvent})
         Me.lvwSplitLog.FullRowSelect = True
         Me.lvwSplitLog.HeaderStyle = System.Windows.Forms.ColumnHeaderStyle.Nonclickable
         Me.lvwSplitLog.Location = New System.Drawing.Point(2, 99)
@@ -565,15 +565,15 @@ Partial Public Class frmMain
         Me.lvwSplitLog.UseCompatibleStateImageBehavior = False
         Me.lvwSplitLog.View = System.Windows.Forms.View.Details
         '
-        'ColumnHeader1
+        'colSplitTime
         '
-        Me.ColumnHeader1.Text = "Time"
-        Me.ColumnHeader1.Width = 67
+        Me.colSplitTime.Text = "Time"
+        Me.colSplitTime.Width = 67
         '
-        'ColumnHeader2
+        'colSplitEvent
         '
-        Me.ColumnHeader2.Text = "Event"
-        Me.ColumnHeader2.Width = 470
+        Me.colSplitEvent.Text = "Event"
+        Me.colSplitEvent.Width = 470
         '
         'labSplit_Presets
         '
@@ -897,8 +897,8 @@ Partial Public Class frmMain
         'pagSettings
         '
         Me.pagSettings.Controls.Add(Me.chkSettings_Join_DeleteParts)
-        Me.pagSettings.Controls.Add(Me.GroupBox1)
-        Me.pagSettings.Controls.Add(Me.Label2)
+        Me.pagSettings.Controls.Add(Me.grpSettings_ShellIntegration)
+        Me.pagSettings.Controls.Add(Me.labSettings_Notice)
         Me.pagSettings.Controls.Add(Me.picSettings)
         Me.pagSettings.ImageIndex = 4
         Me.pagSettings.Location = New System.Drawing.Point(4, 23)
@@ -919,17 +919,17 @@ Partial Public Class frmMain
         Me.chkSettings_Join_DeleteParts.Text = "Delete .partXXX files after a successful Join operation."
         Me.chkSettings_Join_DeleteParts.UseVisualStyleBackColor = False
         '
-        'GroupBox1
+        'grpSettings_ShellIntegration
         '
-        Me.GroupBox1.BackColor = System.Drawing.Color.Transparent
-        Me.GroupBox1.Controls.Add(Me.cmdSettings_DisintegrateWithShell)
-        Me.GroupBox1.Controls.Add(Me.cmdSettings_IntegrateWithShell)
-        Me.GroupBox1.Location = New System.Drawing.Point(409, 212)
-        Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(150, 86)
-        Me.GroupBox1.TabIndex = 3
-        Me.GroupBox1.TabStop = False
-        Me.GroupBox1.Text = "Windows Shell Integration"
+        Me.grpSettings_ShellIntegration.BackColor = System.Drawing.Color.Transparent
+        Me.grpSettings_ShellIntegration.Controls.Add(Me.cmdSettings_DisintegrateWithShell)
+        Me.grpSettings_ShellIntegration.Controls.Add(Me.cmdSettings_IntegrateWithShell)
+        Me.grpSettings_ShellIntegration.Location = New System.Drawing.Point(409, 212)
+        Me.grpSettings_ShellIntegration.Name = "grpSettings_ShellIntegration"
+        Me.grpSettings_ShellIntegration.Size = New System.Drawing.Size(150, 86)
+        Me.grpSettings_ShellIntegration.TabIndex = 3
+        Me.grpSettings_ShellIntegration.TabStop = False
+        Me.grpSettings_ShellIntegration.Text = "Windows Shell Integration"
         '
         'cmdSettings_DisintegrateWithShell
         '
@@ -949,15 +949,15 @@ Partial Public Class frmMain
         Me.cmdSettings_IntegrateWithShell.TabIndex = 0
         Me.cmdSettings_IntegrateWithShell.Text = "Integrate"
         '
-        'Label2
+        'labSettings_Notice
         '
-        Me.Label2.AutoSize = True
-        Me.Label2.BackColor = System.Drawing.Color.Transparent
-        Me.Label2.Location = New System.Drawing.Point(76, 28)
-        Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(293, 13)
-        Me.Label2.TabIndex = 0
-        Me.Label2.Text = "This section is incomplete. Settings are not currently saved."
+        Me.labSettings_Notice.AutoSize = True
+        Me.labSettings_Notice.BackColor = System.Drawing.Color.Transparent
+        Me.labSettings_Notice.Location = New System.Drawing.Point(76, 28)
+        Me.labSettings_Notice.Name = "labSettings_Notice"
+        Me.labSettings_Notice.Size = New System.Drawing.Size(293, 13)
+        Me.labSettings_Notice.TabIndex = 0
+        Me.labSettings_Notice.Text = "This section is incomplete. Settings are not currently saved."
         '
         'picSettings
         '
@@ -972,7 +972,7 @@ Partial Public Class frmMain
         '
         'pagAbout
         '
-        Me.pagAbout.Controls.Add(Me.Label1)
+        Me.pagAbout.Controls.Add(Me.labAbout_Description)
         Me.pagAbout.Controls.Add(Me.lnkAbout_CheckForUpdate)
         Me.pagAbout.Controls.Add(Me.labAbout_Date)
         Me.pagAbout.Controls.Add(Me.lnkAbout_Website)
@@ -986,14 +986,14 @@ Partial Public Class frmMain
         Me.pagAbout.Text = "About"
         Me.pagAbout.UseXPStyles = True
         '
-        'Label1
+        'labAbout_Description
         '
-        Me.Label1.BackColor = System.Drawing.Color.Transparent
-        Me.Label1.Location = New System.Drawing.Point(89, 94)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(464, 45)
-        Me.Label1.TabIndex = 5
-        Me.Label1.Text = resources.GetString("Label1.Text")
+        Me.labAbout_Description.BackColor = System.Drawing.Color.Transparent
+        Me.labAbout_Description.Location = New System.Drawing.Point(89, 94)
+        Me.labAbout_Description.Name = "labAbout_Description"
+        Me.labAbout_Description.Size = New System.Drawing.Size(464, 45)
+        Me.labAbout_Description.TabIndex = 5
+        Me.labAbout_Description.Text = resources.GetString("labAbout_Description.Text")
         '
         'lnkAbout_CheckForUpdate
         '
@@ -1200,7 +1200,7 @@ Partial Public Class frmMain
         Me.grpChecksum_Mode.ResumeLayout(False)
         Me.pagSettings.ResumeLayout(False)
         Me.pagSettings.PerformLayout()
-        Me.GroupBox1.ResumeLayout(False)
+        Me.grpSettings_ShellIntegration.ResumeLayout(False)
         CType(Me.picSettings, System.ComponentModel.ISupportInitialize).EndInit()
         Me.pagAbout.ResumeLayout(False)
         Me.pagAbout.PerformLayout()

@@ -70,8 +70,8 @@ Partial Public Class frmMain
     Friend WithEvents txtSplit_SplitSize As System.Windows.Forms.TextBox
     Friend WithEvents radSplit_SizeTypeMB As System.Windows.Forms.RadioButton
     Friend WithEvents radSplit_SizeTypeKB As System.Windows.Forms.RadioButton
-    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
-    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colSplitTime As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colSplitEvent As System.Windows.Forms.ColumnHeader
     Friend WithEvents lvwSplitLog As System.Windows.Forms.ListView
     Friend WithEvents cmdSplit_OutputPath As VellaZa.Controls.GraphicButton
 #End Region
