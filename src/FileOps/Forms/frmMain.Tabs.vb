@@ -11,14 +11,6 @@ Namespace Forms
     Partial Public Class frmMain
         Inherits System.Windows.Forms.Form
 
-#Region " Global Declarations "
-
-#End Region
-
-#Region " Windows Forms Designer "
-
-#End Region
-
 #Region " Form Functionality "
 
         Private Sub frmMain_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load

@@ -3,10 +3,6 @@ Imports VellaZa.Suite.FileSystem
 Namespace Split
 Public Class Joiner
 
-#Region "Constructor(s)"
-
-#End Region
-
 #Region "Subroutines"
   ''' <summary>
   ''' Writes "&lt;name without extension&gt; - Join.bat" into Directory. The script works in its own
@@ -48,10 +44,6 @@ Public Class Joiner
 
     Logging.Split.Add("Batch file successfully created.")
   End Sub
-
-#End Region
-
-#Region "Events"
 
 #End Region
 
